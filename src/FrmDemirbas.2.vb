@@ -171,7 +171,7 @@ Partial Public Class FrmDemirbas
                 txtAmortisman.EditValue = CDec(Okuyucu("DEMAMORYUZDE").ToString)
                 txtAmortismanSuresi.EditValue = CInt(Okuyucu("DEMAMORSURE").ToString)
                 txtAmortismanBitis.EditValue = CInt(Okuyucu("DEMAMORBITIS").ToString)
-                txtAmartismanDonemiGRP.SelectedIndex = CInt(Okuyucu("DEMAMORDONEM").ToString)
+                txtAmartismanDonemiGRP.EditValue = CShort(Okuyucu("DEMAMORDONEM").ToString)
                 txtAciklama1.Text = Okuyucu("DEMACIK1").ToString
                 txtAcikalama2.Text = Okuyucu("DEMACIK2").ToString
                 txtAciklama3.Text = Okuyucu("DEMACIK3").ToString

@@ -155,9 +155,6 @@ Partial Class FrmDemirbas
             ' update will not see them as new or modified.
             DtZimmet.AcceptChanges()
             Msg.Mesaj(Msg.AskAdd, False)
-            ' Needs a numeric KayitNo. The round trip through Integer also trims spaces and
-            ' leading zeros from the id.
-            demirbaslist(CType(CType(txtKayitNo.Text, Integer), String))
             YeniZimmet()
         Catch ex As Exception
             Msg.Hata(ex)
