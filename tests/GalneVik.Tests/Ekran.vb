@@ -18,12 +18,16 @@ Public Module Ekran
     Private ReadOnly Goruldu As New HashSet(Of Form)
     Private Kapi As Form
     Private AdimHatasi As Exception
+    ' Mono's own mark that a form's Load has finished and Shown was raised.
+    Private ReadOnly Gosterildi As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.Instance Or BindingFlags.NonPublic)
 
     Private Sub Baslat()
         If Kapi IsNot Nothing Then Return
         Dim hazir As New ManualResetEvent(False)
         Dim ui As New Thread(
             Sub()
+                Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+                AddHandler Application.ThreadException, Sub(sender, e) AdimHatasi = e.Exception
                 GalneVik.Program.Ayarla()
                 Kapi = New Form
                 Dim tutamak = Kapi.Handle
@@ -66,7 +70,7 @@ Public Module Ekran
                 Goruldu.Add(f)
                 Mesajlar.Add(DirectCast(f, XtraMessageBoxForm).MessageText)
                 f.DialogResult = If(Cevaplar.Count > 0, Cevaplar.Dequeue(), DialogResult.OK)
-            ElseIf f.Modal Then
+            ElseIf f.Modal AndAlso CBool(Gosterildi.GetValue(f)) Then
                 Goruldu.Add(f)
                 Acilanlar.Add(f.GetType.Name)
                 If Adimlar.Count = 0 Then f.DialogResult = DialogResult.Cancel : Continue For
