@@ -18,6 +18,7 @@ Public Module Ekran
     Private ReadOnly Goruldu As New HashSet(Of Form)
     Private Kapi As Form
     Private AdimHatasi As Exception
+    Private Saat As System.Threading.Timer
     ' Mono's own mark that a form's Load has finished and Shown was raised.
     Private ReadOnly Gosterildi As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.Instance Or BindingFlags.NonPublic)
 
@@ -31,9 +32,8 @@ Public Module Ekran
                 GalneVik.Program.Ayarla()
                 Kapi = New Form
                 Dim tutamak = Kapi.Handle
-                Dim saat As New System.Windows.Forms.Timer With {.Interval = 50}
-                AddHandler saat.Tick, AddressOf Yokla
-                saat.Start()
+                ' A thread timer posting to the UI thread keeps answering inside nested dialog loops.
+                Saat = New System.Threading.Timer(Sub() Kapi.BeginInvoke(New MethodInvoker(AddressOf Yokla)), Nothing, 50, 50)
                 hazir.Set()
                 Application.Run()
             End Sub)
@@ -63,23 +63,29 @@ Public Module Ekran
         If hata IsNot Nothing Then Throw New Exception(hata.ToString, hata)
     End Sub
 
-    Private Sub Yokla(sender As Object, e As EventArgs)
+    Private Sub Yokla()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f Is Kapi OrElse Not f.Visible OrElse Goruldu.Contains(f) Then Continue For
             If TypeOf f Is XtraMessageBoxForm Then
                 Goruldu.Add(f)
                 Mesajlar.Add(DirectCast(f, XtraMessageBoxForm).MessageText)
                 f.DialogResult = If(Cevaplar.Count > 0, Cevaplar.Dequeue(), DialogResult.OK)
-            ElseIf f.Modal AndAlso CBool(Gosterildi.GetValue(f)) Then
+            ElseIf f.Modal AndAlso (Adimlar.Count = 0 OrElse CBool(Gosterildi.GetValue(f))) Then
                 Goruldu.Add(f)
                 Acilanlar.Add(f.GetType.Name)
                 If Adimlar.Count = 0 Then f.DialogResult = DialogResult.Cancel : Continue For
-                Try
-                    Adimlar.Dequeue()(f)
-                Catch ex As Exception
-                    AdimHatasi = ex
-                    f.DialogResult = DialogResult.Cancel
-                End Try
+                ' Posted, not run here, so the dialogs the step opens are answered by later ticks.
+                Dim adim = Adimlar.Dequeue()
+                Dim form = f
+                f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        Try
+                            adim(form)
+                        Catch ex As Exception
+                            AdimHatasi = ex
+                            form.DialogResult = DialogResult.Cancel
+                        End Try
+                    End Sub))
             End If
         Next
     End Sub
