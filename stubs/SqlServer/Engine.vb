@@ -476,7 +476,8 @@ Public Class Engine
                         If decl(c) IsNot Nothing Then
                             ci = Kind(decl(c))
                         Else  ' an expression: typed by its values
-                            Dim vals = raw.Select(Function(r) r(c)).Where(Function(x) x IsNot Nothing AndAlso Not TypeOf x Is DBNull).ToList()
+                            Dim sutun = c
+                            Dim vals = raw.Select(Function(r) r(sutun)).Where(Function(x) x IsNot Nothing AndAlso Not TypeOf x Is DBNull).ToList()
                             ci = New ColInfo With {.Kind = If(vals.Count = 0 OrElse vals.Any(Function(x) TypeOf x Is String OrElse TypeOf x Is Byte()), "S"c,
                                                    If(vals.Any(Function(x) TypeOf x Is Double), "F"c,
                                                    If(vals.All(Function(x) CLng(x) >= Integer.MinValue AndAlso CLng(x) <= Integer.MaxValue), "I"c, "L"c)))}
