@@ -15,6 +15,10 @@ Public Module Ekran
     Public ReadOnly Cevaplar As New Queue(Of DialogResult)
     Public ReadOnly Adimlar As New Queue(Of Action(Of Form))
     Public ReadOnly Acilanlar As New List(Of String)
+    ''' <summary>
+    ''' Called with each message box's text while the box is still up, before it is answered.
+    ''' </summary>
+    Public Okurken As Action(Of String)
     Private ReadOnly Goruldu As New HashSet(Of Form)
     Private Kapi As Form
     Private AdimHatasi As Exception
@@ -52,6 +56,7 @@ Public Module Ekran
         Kapi.Invoke(New MethodInvoker(
             Sub()
                 Mesajlar.Clear() : Cevaplar.Clear() : Adimlar.Clear() : Acilanlar.Clear()
+                Okurken = Nothing
                 AdimHatasi = Nothing
                 Try
                     adim()
@@ -69,6 +74,7 @@ Public Module Ekran
             If TypeOf f Is XtraMessageBoxForm Then
                 Goruldu.Add(f)
                 Mesajlar.Add(DirectCast(f, XtraMessageBoxForm).MessageText)
+                If Okurken IsNot Nothing Then Okurken(Mesajlar.Last)
                 f.DialogResult = If(Cevaplar.Count > 0, Cevaplar.Dequeue(), DialogResult.OK)
             ElseIf f.Modal AndAlso (Adimlar.Count = 0 OrElse CBool(Gosterildi.GetValue(f))) Then
                 Goruldu.Add(f)

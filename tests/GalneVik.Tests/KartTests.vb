@@ -99,12 +99,14 @@ Public Class KartTests
             End Sub)
     End Sub
 
-    ' A new card is written after the prompt with the typed values and its record no. shows.
+    ' A new card is inserted after the prompt with the typed values (read while Kaydet's saved
+    ' message is up, before the update that follows it) and its record no. shows.
     <Fact>
     Public Sub Yeni_kart_kaydedilir()
         Dim no = YeniNo()
         Dim kat = "Kat " & no
         Dim katId As Integer
+        Dim r As DataRow = Nothing
         Calistir(
             Sub()
                 katId = CInt(Sorgu("INSERT INTO TIK_TDEMKATEGORI(DEMKATACIK) VALUES(@p0); SELECT SCOPE_IDENTITY()", kat))
@@ -122,27 +124,36 @@ Public Class KartTests
                 kart.txtAlisfiyati.EditValue = 1000D
                 kart.txtAlimKDV.EditValue = 18D
                 kart.txtOzelKod2.Text = "MRK"
+                Okurken = Sub(m) If m = Kaydedildi AndAlso r Is Nothing Then r = Satir(no)
                 kart.btnKaydet.PerformClick()
                 Assert.Equal(Sor, Mesajlar.First)
-                Assert.Contains(Kaydedildi, Mesajlar)
-                Assert.Equal(Alan(no, "DEMID").ToString, kart.txtKayitNo.Text)
+                Assert.Equal(r("DEMID").ToString, kart.txtKayitNo.Text)
                 kart.Close()
             End Sub)
         Assert.Equal(1, CInt(Sorgu("SELECT COUNT(*) FROM TIK_TDEMKART WHERE DEMNO=@p0", no)))
-        Assert.Equal(2, CInt(Alan(no, "DEMDURUM")))
-        Assert.Equal("Masa", Alan(no, "DEMCINS"))
-        Assert.Equal(katId, CInt(Alan(no, "DEMKATEGORI")))
-        Assert.Equal("KUTU", Alan(no, "DEMBIRIM"))
-        Assert.Equal("Acme", Alan(no, "DEMMARKA"))
-        Assert.Equal("Almanya", Alan(no, "DEMMENSEI"))
-        Assert.Equal(1, CInt(Alan(no, "DEMAMORDONEM")))
-        Assert.Equal(#2024-01-15#, CDate(Alan(no, "DEMALIMTAR")))
-        Assert.Equal(#2024-06-20#, CDate(Alan(no, "DEMSATTAR")))
-        Assert.Equal("120.001", Alan(no, "DEMALIMCARKOD"))
-        Assert.Equal(1000D, CDec(Alan(no, "DEMALIMFIYTUTAR")))
-        Assert.Equal(1180D, CDec(Alan(no, "DEMALIMGENTOP")))
-        Assert.Equal("MRK", Alan(no, "DEMOZKOD2"))
+        Assert.Equal(2, CInt(r("DEMDURUM")))
+        Assert.Equal("Masa", r("DEMCINS"))
+        Assert.Equal(katId, CInt(r("DEMKATEGORI")))
+        Assert.Equal("KUTU", r("DEMBIRIM"))
+        Assert.Equal("Acme", r("DEMMARKA"))
+        Assert.Equal("Almanya", r("DEMMENSEI"))
+        Assert.Equal(1, CInt(r("DEMAMORDONEM")))
+        Assert.Equal(#2024-01-15#, CDate(r("DEMALIMTAR")))
+        Assert.Equal(#2024-06-20#, CDate(r("DEMSATTAR")))
+        Assert.Equal("120.001", r("DEMALIMCARKOD"))
+        Assert.Equal(1000D, CDec(r("DEMALIMFIYTUTAR")))
+        Assert.Equal(1180D, CDec(r("DEMALIMGENTOP")))
+        Assert.Equal("MRK", r("DEMOZKOD2"))
     End Sub
+
+    Private Shared Function Satir(no As String) As DataRow
+        Dim t As New DataTable
+        Using a As New SqlClient.SqlDataAdapter("SELECT * FROM TIK_TDEMKART WHERE DEMNO=@p0", ObredexCommon.Islemler.Command.Connection.ConnectionString)
+            a.SelectCommand.Parameters.AddWithValue("@p0", no)
+            a.Fill(t)
+        End Using
+        Return t.Rows(0)
+    End Function
 
     ' A loaded card is updated in place, not written a second time.
     <Fact>
