@@ -80,18 +80,12 @@ Public Module Ekran
                 Goruldu.Add(f)
                 Acilanlar.Add(f.GetType.Name)
                 If Adimlar.Count = 0 Then f.DialogResult = DialogResult.Cancel : Continue For
-                ' Posted, not run here, so the dialogs the step opens are answered by later ticks.
-                Dim adim = Adimlar.Dequeue()
-                Dim form = f
-                f.BeginInvoke(New MethodInvoker(
-                    Sub()
-                        Try
-                            adim(form)
-                        Catch ex As Exception
-                            AdimHatasi = ex
-                            form.DialogResult = DialogResult.Cancel
-                        End Try
-                    End Sub))
+                Try
+                    Adimlar.Dequeue()(f)
+                Catch ex As Exception
+                    AdimHatasi = ex
+                    f.DialogResult = DialogResult.Cancel
+                End Try
             End If
         Next
     End Sub
