@@ -116,6 +116,8 @@ Partial Public Class FrmDemirbas
             txtZimTeslimEden.EditValue = Nothing
             txtZimTeslimAlan.EditValue = Nothing
             txtZimAcik.Text = ""
+            txtZimHandle.Text = ""
+            txtZimDemId.Text = ""
             ' Baglan is shared by every method. It is always closed and opened again so each step
             ' starts on a fresh open connection.
             If Baglan.State = ConnectionState.Open Then Baglan.Close()

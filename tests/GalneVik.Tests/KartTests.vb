@@ -70,7 +70,8 @@ Public Class KartTests
             End Sub)
     End Sub
 
-    ' Yeni clears a filled card and its assignments and binds an empty grid.
+    ' Yeni clears a filled card, its assignments and the assignment editor (even one holding a
+    ' row of the old card) and binds an empty grid that takes a new row.
     <Fact>
     Public Sub Yeni_alanlari_sifirlar_ve_bos_zimmet_tablosu_baglar()
         Calistir(
@@ -83,6 +84,7 @@ Public Class KartTests
                 kart.txtAmartismanDonemiGRP.SelectedIndex = 0
                 kart.txtdtAlimTarih.EditValue = #2024-01-15#
                 Zimmet(kart, #2024-02-01#, "Ali Yılmaz", "Ayşe Demir", "ilk")
+                Sec(kart.GridControl1, 0)
                 kart.btnYeni.PerformClick()
                 Assert.Equal("", kart.txtKayitNo.Text)
                 Assert.Equal("", kart.txtDemirbasNo.Text)
@@ -95,6 +97,9 @@ Public Class KartTests
                 Assert.Equal(Date.Today, CDate(kart.txtdtGirisTarih.EditValue).Date)
                 Assert.Equal(0, kart.GridView1.DataRowCount)
                 Assert.True(DirectCast(kart.GridControl1.DataSource, DataTable).Columns.Contains("DEMZIMPERID"))
+                Zimmet(kart, #2024-03-01#, "Mehmet Kaya", "Ali Yılmaz", "yeni")
+                Assert.Equal("Kayıt Listeye Eklendi.", Mesajlar.Last)
+                Assert.Equal({"yeni"}, Notlar(kart))
                 kart.Close()
             End Sub)
     End Sub
