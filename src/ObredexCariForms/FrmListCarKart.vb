@@ -8,8 +8,8 @@ Imports ObredexCommon
 Namespace ObredexCariForms
 
     ''' <summary>
-    ''' Cari hesap listesi (CARKART). Seçim modunda çift tıklanan / Enter basılan satır Result'a
-    ''' eklenir ve form OK ile kapanır; gözatma modunda aynı liste seçim yapmadan gösterilir.
+    ''' The account list (CARKART). In picker mode the row double-clicked or entered is added to
+    ''' Result and the form closes with OK; in browse mode the same list is shown without picking.
     ''' </summary>
     Public Class FrmListCarKart
         Inherits XtraForm
@@ -75,7 +75,7 @@ Namespace ObredexCariForms
         End Sub
 
         ''' <summary>
-        ''' Kod veya ünvan aranan metni içeren hesapları listeler; '*' joker karakterdir.
+        ''' Lists the accounts whose code or title contains the searched text; '*' is a wildcard.
         ''' </summary>
         Public Sub List()
             Try

@@ -8,8 +8,8 @@ Imports ObredexCommon
 Namespace ObredexForms
 
     ''' <summary>
-    ''' Grid görünümünün görünen sütun ve satırlarını, ekranda görünen metinleriyle ';' ayraçlı
-    ''' UTF-8 CSV dosyasına yazar.
+    ''' Writes the grid view's visible columns and rows, as the text shown on screen, to a
+    ''' ';'-separated UTF-8 CSV file.
     ''' </summary>
     Public Class FrmExport
         Inherits XtraForm
@@ -87,8 +87,8 @@ Namespace ObredexForms
         End Sub
 
         ''' <summary>
-        ''' Başlık satırı görünen sütunların başlıkları (görünüm sırasıyla), ardından her veri
-        ''' satırında hücrelerin ekranda görünen metinleri.
+        ''' A header line of the visible columns' captions (in display order), then each data
+        ''' row's cells as the text shown.
         ''' </summary>
         Public Sub DisaVer(ByVal yol As String)
             Dim kolonlar As New List(Of GridColumn)

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Drawing.Printing
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Columns
@@ -9,8 +8,8 @@ Imports ObredexCommon
 Namespace ObredexForms
 
     ''' <summary>
-    ''' Modül için kayıtlı yazdırma dizaynlarını (DIZAYN) listeler; seçilen dizaynla kayitNo
-    ''' numaralı kaydı yazdırır (önizleme).
+    ''' Lists the print designs (DIZAYN) saved for the module; prints record KayitNo with the
+    ''' chosen design (preview).
     ''' </summary>
     Public Class FrmListDizaynTip
         Inherits XtraForm
@@ -86,8 +85,8 @@ Namespace ObredexForms
         End Sub
 
         ''' <summary>
-        ''' Odaktaki dizaynla kaydı yazdırır. Kaydedilmemiş kart (boş / sayısal olmayan kayıt no)
-        ''' yazdırılmaz.
+        ''' Prints the record with the focused design. An unsaved card (empty or non-numeric
+        ''' record no.) is not printed.
         ''' </summary>
         Public Sub Yazdir()
             Dim id As Integer
@@ -161,54 +160,18 @@ Namespace ObredexForms
 
 #Region "Rapor"
         ' STAND-IN: this region stands in for the maker's report designer/renderer, which is not
-        ' rebuilt. It only builds plain page text (the design's name as title, then one
-        ' "COLUMN: value" line per field of the record) and shows it in a PrintPreviewDialog over
-        ' a PrintDocument that draws that text.
-
-        Private _RaporMetni As String = ""
-        Private _Onizleme As PrintPreviewDialog
-        Private Satirlar As New List(Of String)
-        Private SiradakiSatir As Integer = 0
-
-        ''' <summary>Son hazırlanan rapor sayfasının metni.</summary>
-        Public ReadOnly Property RaporMetni As String
-            Get
-                Return _RaporMetni
-            End Get
-        End Property
-
-        ''' <summary>Son gösterilen baskı önizleme penceresi.</summary>
-        Public ReadOnly Property Onizleme As PrintPreviewDialog
-            Get
-                Return _Onizleme
-            End Get
-        End Property
+        ' rebuilt. It shows the page on screen in a plain preview window titled with the design's
+        ' name: the name, then one "COLUMN: value" line per field of the record.
 
         Private Sub Onizle(ByVal baslik As String, ByVal row As DataRow)
-            Satirlar = New List(Of String) From {baslik}
+            Dim satirlar As New List(Of String) From {baslik}
             For Each c As DataColumn In row.Table.Columns
-                Satirlar.Add(c.ColumnName & ": " & If(row.IsNull(c), "", Convert.ToString(row(c)).Trim))
+                satirlar.Add(c.ColumnName & ": " & If(row.IsNull(c), "", Convert.ToString(row(c)).Trim))
             Next
-            _RaporMetni = String.Join(vbCrLf, Satirlar)
-            Dim doc As New PrintDocument With {.DocumentName = baslik}
-            AddHandler doc.BeginPrint, Sub(s, ev) SiradakiSatir = 0
-            AddHandler doc.PrintPage, AddressOf Doc_PrintPage
-            _Onizleme = New PrintPreviewDialog With {.Document = doc, .Text = baslik, .Width = 800, .Height = 600}
-            _Onizleme.ShowDialog(Me)
-        End Sub
-
-        Private Sub Doc_PrintPage(sender As Object, e As PrintPageEventArgs)
-            Using baslikFont As New Font("Arial", 14, FontStyle.Bold), font As New Font("Arial", 10)
-                Dim y As Single = e.MarginBounds.Top
-                While SiradakiSatir < Satirlar.Count
-                    Dim f As Font = If(SiradakiSatir = 0, baslikFont, font)
-                    Dim h As Single = f.GetHeight(e.Graphics) + If(SiradakiSatir = 0, 10, 2)
-                    If y + h > e.MarginBounds.Bottom AndAlso y > e.MarginBounds.Top Then Exit While
-                    e.Graphics.DrawString(Satirlar(SiradakiSatir), f, Brushes.Black, e.MarginBounds.Left, y)
-                    y += h
-                    SiradakiSatir += 1
-                End While
-                e.HasMorePages = SiradakiSatir < Satirlar.Count
+            Using onizleme As New XtraForm With {.Text = baslik, .Size = New Size(800, 600), .StartPosition = FormStartPosition.CenterParent}
+                onizleme.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical,
+                    .Dock = DockStyle.Fill, .Text = String.Join(vbCrLf, satirlar)})
+                onizleme.ShowDialog(Me)
             End Using
         End Sub
 #End Region

@@ -8,8 +8,8 @@ Imports ObredexCommon
 Namespace ObredexForms
 
     ''' <summary>
-    ''' Bir modülün belirli tipteki özel kodlarını (OZKOD) listeler; seçilen kod Result'a eklenir
-    ''' ve form OK ile kapanır.
+    ''' Lists a module's special codes (OZKOD) of one type; the picked code is added to Result
+    ''' and the form closes with OK.
     ''' </summary>
     Public Class FrmListOzkod
         Inherits XtraForm

@@ -410,7 +410,8 @@ Public Class KartTests
             End Sub)
     End Sub
 
-    ' Yazdır lists the card designs and prints the saved card's fields.
+    ' Yazdır lists the card designs and prints the saved card: a window shows the design's name
+    ' and the card's fields.
     <Fact>
     Public Sub Yazdir_kart_dizayniyla_kaydi_basar()
         Dim no = YeniNo()
@@ -427,8 +428,11 @@ Public Class KartTests
                         dizaynlar.Add(d.GridView1.GetRowCellValue(i, "DIZADI").ToString)
                     Next
                     Sec(d.GridControl1, 0)
-                    rapor = d.RaporMetni
                     d.btnKapat.PerformClick()
+                End Sub)
+                Adimlar.Enqueue(Sub(f As Form)
+                    rapor = f.Text & vbCrLf & f.Controls.OfType(Of TextBox).Single.Text
+                    f.Close()
                 End Sub)
                 kart.btnYazdir.PerformClick()
                 Assert.Equal({"Demirbaş Kartı"}, dizaynlar)

@@ -113,10 +113,18 @@ Public Class ListeTests
                                     Dim dizayn = DirectCast(f, FrmListDizaynTip)
                                     Assert.Equal(Obredex.Enums.Design.Moduller.Demirbas, dizayn.Modul)
                                     Assert.Equal(b.ToString, dizayn.KayitNo)
+                                    dizayn.btnYazdir.PerformClick()
+                                    f.Close()
+                                End Sub)
+                Dim sayfa As String = Nothing
+                Adimlar.Enqueue(Sub(f As Form)
+                                    sayfa = f.Text & vbCrLf & f.Controls.OfType(Of TextBox).Single.Text
                                     f.Close()
                                 End Sub)
                 Odakla(liste, b)
                 liste.btnYazdir.PerformClick()
+                Assert.StartsWith("Demirbaş Listesi", sayfa)
+                Assert.Contains("DEMNO: B" & u, sayfa)
                 Dim dosya = Path.Combine(Path.GetTempPath, u & ".csv")
                 Adimlar.Enqueue(Sub(f As Form)
                                     Dim disa = DirectCast(f, FrmExport)
@@ -127,7 +135,7 @@ Public Class ListeTests
                 liste.GroupControl2.Controls.OfType(Of Button).Single(Function(d) d.Text = "Dışa Ver").PerformClick()
                 Assert.Contains("B" & u, File.ReadAllText(dosya))
                 File.Delete(dosya)
-                Assert.Equal({"FrmListDizaynTip", "FrmExport"}, Acilanlar)
+                Assert.Equal({"FrmListDizaynTip", "XtraForm", "FrmExport"}, Acilanlar)
                 liste.txtAra.Text = "yok" & u
                 Assert.False(liste.btnDuzenle.Enabled)
                 Assert.False(liste.btnYazdir.Enabled)
