@@ -168,9 +168,8 @@ Namespace ObredexForms
             For Each c As DataColumn In row.Table.Columns
                 satirlar.Add(c.ColumnName & ": " & If(row.IsNull(c), "", Convert.ToString(row(c)).Trim))
             Next
-            Using onizleme As New XtraForm With {.Text = baslik, .Size = New Size(800, 600), .StartPosition = FormStartPosition.CenterParent}
-                onizleme.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical,
-                    .Dock = DockStyle.Fill, .Text = String.Join(vbCrLf, satirlar)})
+            Using onizleme As New XtraForm With {.Text = baslik, .Size = New Size(800, 600), .StartPosition = FormStartPosition.CenterScreen, .AutoScroll = True}
+                onizleme.Controls.Add(New Label With {.AutoSize = True, .Padding = New Padding(10), .Text = String.Join(vbCrLf, satirlar)})
                 onizleme.ShowDialog(Me)
             End Using
         End Sub

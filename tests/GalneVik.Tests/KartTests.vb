@@ -431,7 +431,7 @@ Public Class KartTests
                     d.btnKapat.PerformClick()
                 End Sub)
                 Adimlar.Enqueue(Sub(f As Form)
-                    rapor = f.Text & vbCrLf & f.Controls.OfType(Of TextBox).Single.Text
+                    rapor = f.Text & vbCrLf & f.Controls.OfType(Of Label).Single.Text
                     f.Close()
                 End Sub)
                 kart.btnYazdir.PerformClick()

@@ -118,7 +118,7 @@ Public Class ListeTests
                                 End Sub)
                 Dim sayfa As String = Nothing
                 Adimlar.Enqueue(Sub(f As Form)
-                                    sayfa = f.Text & vbCrLf & f.Controls.OfType(Of TextBox).Single.Text
+                                    sayfa = f.Text & vbCrLf & f.Controls.OfType(Of Label).Single.Text
                                     f.Close()
                                 End Sub)
                 Odakla(liste, b)
