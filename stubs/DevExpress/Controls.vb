@@ -9,6 +9,28 @@ Namespace DevExpress.XtraEditors
     Public Class XtraForm
         Inherits Form
         Public ReadOnly Property IconOptions As New FormIconOptions()
+
+        ''' <summary>A key that is the ItemShortcut of a shown, enabled bar item clicks that item, whichever control has focus.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            Dim item = ShownBarItems(Me).FirstOrDefault(Function(i) i.Enabled AndAlso i.ItemShortcut IsNot Nothing AndAlso i.ItemShortcut.Key = keyData)
+            If item Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+            item.PerformClick()
+            Return True
+        End Function
+
+        Private Shared Iterator Function ShownBarItems(parent As Control) As IEnumerable(Of DevExpress.XtraBars.BarItem)
+            For Each c As Control In parent.Controls
+                If Not c.Visible Then Continue For
+                If TypeOf c Is ToolStrip Then
+                    For Each b In DirectCast(c, ToolStrip).Items.OfType(Of ToolStripButton)()
+                        If b.Available AndAlso TypeOf b.Tag Is DevExpress.XtraBars.BarItem Then Yield DirectCast(b.Tag, DevExpress.XtraBars.BarItem)
+                    Next
+                End If
+                For Each i In ShownBarItems(c)
+                    Yield i
+                Next
+            Next
+        End Function
     End Class
     Public Class FormIconOptions
         Public Property Image As Image

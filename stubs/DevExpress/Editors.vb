@@ -19,6 +19,7 @@ Namespace DevExpress.XtraEditors
         Protected Friend Inner As Control
         Protected ReadOnly Props As RepositoryItem
         Private _buttons As New List(Of Control)
+        Private _shownButtons As EditorButtonCollection, _click As Action(Of EditorButton)
 
         Protected Sub New(props As RepositoryItem, inner As Control)
             Me.Props = props
@@ -99,8 +100,18 @@ Namespace DevExpress.XtraEditors
             End If
         End Sub
 
+        ''' <summary>A key that is the Shortcut of one of the shown editor buttons clicks that button.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            Dim eb = _shownButtons?.FirstOrDefault(Function(b) b.Enabled AndAlso b.Visible AndAlso b.Shortcut IsNot Nothing AndAlso b.Shortcut.Key = keyData)
+            If eb Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+            _click(eb)
+            Return True
+        End Function
+
         ''' <summary>Shows the given editor buttons as real buttons beside the inner control.</summary>
         Protected Sub ShowButtons(buttons As EditorButtonCollection, skipCombo As Boolean, click As Action(Of EditorButton))
+            _shownButtons = buttons
+            _click = click
             For Each b In _buttons
                 Controls.Remove(b)
                 b.Dispose()
@@ -140,6 +151,7 @@ Namespace DevExpress.XtraEditors
         Protected Sub New(props As RepositoryItemTextEdit)
             MyBase.New(props, New TextBox())
             AddHandler Inner.KeyPress, AddressOf BoxKeyPress
+            AddHandler Inner.Leave, Sub() If Properties.IsNumeric AndAlso _value IsNot Nothing Then EditValue = _value
         End Sub
 
         Public ReadOnly Property Properties As RepositoryItemTextEdit
@@ -154,7 +166,7 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
-        ''' <summary>The text, or a Decimal (Nothing when empty) for a numeric mask.</summary>
+        ''' <summary>The text, or a Decimal (Nothing when empty) for a numeric mask, shown through DisplayFormat.</summary>
         Public Overrides Property EditValue As Object
             Get
                 If Not Properties.IsNumeric Then Return Box.Text
@@ -169,7 +181,7 @@ Namespace DevExpress.XtraEditors
                 _value = ToDecimal(value)
                 _setting = True
                 Try
-                    Box.Text = If(_value Is Nothing, "", CDec(_value).ToString(CultureInfo.CurrentCulture))
+                    Box.Text = If(_value Is Nothing, "", Properties.DisplayFormat.Format(_value))
                 Finally
                     _setting = False
                 End Try

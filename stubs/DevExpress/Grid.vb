@@ -96,6 +96,7 @@ Namespace DevExpress.XtraGrid
                         gv.Columns.Add(New GridColumn With {.FieldName = dc.ColumnName, .Caption = dc.ColumnName, .Name = "col" & dc.ColumnName, .Visible = True})
                     Next
                 End If
+                If gv IsNot Nothing Then gv.FocusReported = False
                 Source.DataSource = value
                 gv?.Rebuild()
             End Set
@@ -288,7 +289,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
     Public Class GridView
         Inherits BaseView
-        Private _dirty As Boolean = True, _building As Boolean, _lastRow As Object, _lastHandle As Integer = Integer.MinValue, _indicatorWidth As Integer = -1
+        Private _dirty As Boolean = True, _building As Boolean, _lastRow As Object, _lastHandle As Integer, _indicatorWidth As Integer = -1
+        ''' <summary>False until FocusedRowObjectChanged is raised for the bound data source.</summary>
+        Friend FocusReported As Boolean
 
         Public Sub New()
             Columns.Added = Sub(c) c.View = Me
@@ -424,16 +427,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return GetDataRow(FocusedRowHandle)
         End Function
 
+        ''' <summary>The cell's value; Nothing for a column with no field name.</summary>
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
             Dim o = RowObject(rowHandle)
-            Return If(o Is Nothing, Nothing, Loose.Member(o, fieldName))
+            Return If(o Is Nothing OrElse String.IsNullOrEmpty(fieldName), Nothing, Loose.Member(o, fieldName))
         End Function
 
         Public Function GetFocusedRowCellValue(fieldName As String) As Object
             Return GetRowCellValue(FocusedRowHandle, fieldName)
         End Function
 
-        ''' <summary>The text the grid shows for that cell (a lookup column shows its display text).</summary>
+        ''' <summary>The text the grid shows for that cell (a lookup column shows its display text, others their DisplayFormat).</summary>
         Public Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
             Return DisplayText(column, GetRowCellValue(rowHandle, column.FieldName))
         End Function
@@ -441,7 +445,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Shared Function DisplayText(column As GridColumn, value As Object) As String
             Dim lookup = TryCast(column?.ColumnEdit, RepositoryItemLookUpEdit)
             If lookup IsNot Nothing Then Return lookup.GetDisplayText(value)
-            Return If(value Is Nothing OrElse value Is DBNull.Value, "", Convert.ToString(value))
+            Return If(value Is Nothing OrElse value Is DBNull.Value, "", column.DisplayFormat.Format(value))
         End Function
 
         ''' <summary>Removes the focused row from its table.</summary>
@@ -478,7 +482,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim h = FocusedRowHandle
             Dim o = RowObject(h)
             If TypeOf o Is DataRowView Then o = DirectCast(o, DataRowView).Row
-            If h = _lastHandle AndAlso o Is _lastRow Then Return
+            If FocusReported AndAlso h = _lastHandle AndAlso o Is _lastRow Then Return
+            FocusReported = True
             _lastHandle = h
             _lastRow = o
             RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(h, o))
@@ -496,7 +501,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)
             Dim c = TryCast(GridControl.Grid.Columns(e.ColumnIndex).Tag, GridColumn)
-            If TypeOf c?.ColumnEdit Is RepositoryItemLookUpEdit Then
+            If TypeOf c?.ColumnEdit Is RepositoryItemLookUpEdit OrElse (c IsNot Nothing AndAlso c.DisplayFormat.FormatType <> FormatType.None) Then
                 e.Value = DisplayText(c, e.Value)
                 e.FormattingApplied = True
             End If

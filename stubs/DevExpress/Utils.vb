@@ -64,6 +64,16 @@ Namespace DevExpress.Utils
     Public Class FormatInfo
         Public Property FormatType As FormatType
         Public Property FormatString As String = ""
+        ''' <summary>The value's text through FormatString in the current culture, when FormatType fits the value.</summary>
+        Friend Function Format(value As Object) As String
+            Dim fits As Boolean
+            Select Case FormatType
+                Case FormatType.DateTime : fits = TypeOf value Is Date
+                Case FormatType.Numeric : fits = TypeOf value IsNot Date AndAlso TypeOf value Is IFormattable
+            End Select
+            If Not fits OrElse FormatString = "" Then Return Convert.ToString(value)
+            Return DirectCast(value, IFormattable).ToString(FormatString, Globalization.CultureInfo.CurrentCulture)
+        End Function
     End Class
 End Namespace
 
