@@ -500,7 +500,8 @@ Public Class KartTests
         Next
     End Function
 
-    ' The group's Dışa Ver button writes the assignment grid's captions and rows to the chosen file.
+    ' The group's Dışa Ver button writes the assignment grid's captions and rows to the chosen file
+    ' (the delete-button column, which has no field, as an empty cell).
     <Fact>
     Public Sub Zimmetler_disa_verilir()
         Dim dosya = Path.Combine(Path.GetTempPath, YeniNo() & ".csv")
@@ -523,8 +524,8 @@ Public Class KartTests
         Dim satirlar = File.ReadAllLines(dosya)
         Assert.StartsWith("Tarih;Teslim Alan;Teslim Eden;Açıklama", satirlar(0))
         Assert.Equal(3, satirlar.Length)
-        Assert.Contains(";Ali Yılmaz;Ayşe Demir;dışa bir", satirlar(1))
-        Assert.Contains(";Mehmet Kaya;Ali Yılmaz;dışa iki", satirlar(2))
+        Assert.EndsWith(";Ali Yılmaz;Ayşe Demir;dışa bir;", satirlar(1))
+        Assert.EndsWith(";Mehmet Kaya;Ali Yılmaz;dışa iki;", satirlar(2))
     End Sub
 
     ' Kapat closes the card.
