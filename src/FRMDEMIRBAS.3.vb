@@ -80,7 +80,7 @@ Partial Public Class FrmDemirbas
             ParametreEkle(cmdInsertStajyer, "@DEMAMORTUR", txtCbAmortismanTuru.SelectedIndex)
             ParametreEkle(cmdInsertStajyer, "@DEMAMORYUZDE", con.DecimalToSting(txtAmortisman.EditValue))
             ParametreEkle(cmdInsertStajyer, "@DEMAMORSURE", txtAmortismanSuresi.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMAMORBITIS", txtAmortismanBitis.Text)
+            ParametreEkle(cmdInsertStajyer, "@DEMAMORBITIS", txtAmortismanBitis.EditValue)
             ParametreEkle(cmdInsertStajyer, "@DEMAMORDONEM", txtAmartismanDonemiGRP.EditValue)
             ParametreEkle(cmdInsertStajyer, "@DEMACIK1", txtAciklama1.Text)
             ParametreEkle(cmdInsertStajyer, "@DEMACIK2", txtAcikalama2.Text)
@@ -203,7 +203,7 @@ Partial Public Class FrmDemirbas
             ParametreEkle(cmdUpdateStajyer, "@DEMGIRISTAR", con.DateToSting(txtdtGirisTarih.EditValue))
             ParametreEkle(cmdUpdateStajyer, "@DEMAMORTUR", txtCbAmortismanTuru.SelectedIndex)
             ParametreEkle(cmdUpdateStajyer, "@DEMAMORYUZDE", con.DecimalToSting(txtAmortisman.EditValue))
-            ' These two fields take EditValue here, while Kaydet takes Text for the same columns.
+            ' The period takes EditValue here, while Kaydet takes Text for the same column.
             ParametreEkle(cmdUpdateStajyer, "@DEMAMORSURE", txtAmortismanSuresi.EditValue)
             ParametreEkle(cmdUpdateStajyer, "@DEMAMORBITIS", txtAmortismanBitis.EditValue)
             ParametreEkle(cmdUpdateStajyer, "@DEMAMORDONEM", txtAmartismanDonemiGRP.EditValue)

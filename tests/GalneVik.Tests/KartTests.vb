@@ -123,6 +123,9 @@ Public Class KartTests
                 kart.txtMarka.Text = "Acme"
                 kart.txtCbMensei.Text = "Almanya"
                 kart.txtAmartismanDonemiGRP.SelectedIndex = 0
+                ' A year typed and left shows through the n0 mask as "2,030".
+                kart.txtAmortismanBitis.Text = "2030"
+                Tetikle(kart.txtAmortismanBitis.Controls(0), "OnLeave", EventArgs.Empty)
                 kart.txtdtAlimTarih.EditValue = #2024-01-15#
                 kart.txtSatisTarihi.EditValue = #2024-06-20#
                 kart.txtAlisCariKodu.Text = "120.001"
@@ -143,6 +146,7 @@ Public Class KartTests
         Assert.Equal("Acme", r("DEMMARKA"))
         Assert.Equal("Almanya", r("DEMMENSEI"))
         Assert.Equal(1, CInt(r("DEMAMORDONEM")))
+        Assert.Equal(2030, CInt(r("DEMAMORBITIS")))
         Assert.Equal(#2024-01-15#, CDate(r("DEMALIMTAR")))
         Assert.Equal(#2024-06-20#, CDate(r("DEMSATTAR")))
         Assert.Equal("120.001", r("DEMALIMCARKOD"))
