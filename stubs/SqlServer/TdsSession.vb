@@ -1,5 +1,6 @@
 ' Stand-in for SQL Server: one client connection speaking TDS 7.4 — PRELOGIN (no encryption),
-' LOGIN7, SQL batches, RPC sp_executesql with typed parameters, ATTENTION — over an Engine.
+' LOGIN7, SQL batches, RPC sp_executesql with typed parameters, ATTENTION, and begin, commit and
+' rollback of a local transaction — over an Engine.
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Numerics
@@ -8,7 +9,7 @@ Imports System.Text
 Public Class TdsSession
     Private ReadOnly Client As TcpClient, Net As Stream
     Private ReadOnly Out As New MemoryStream
-    Private PacketSize As Integer = 4096, Spid As Integer, Eng As Engine
+    Private PacketSize As Integer = 4096, Spid As Integer, Eng As Engine, InTransaction As Boolean
     Private Shared NextSpid As Integer = 51
     Private Shared ReadOnly Collation As Byte() = {&H9, &H4, &HD0, &H0, &H34}   ' SQL_Latin1_General_CP1_CI_AS
     Private Shared ReadOnly Uni As Encoding = Encoding.Unicode
@@ -30,6 +31,7 @@ Public Class TdsSession
                     Case 1 : Dim p = SkipHeaders(data) : Exec(Uni.GetString(data, p, data.Length - p), New Dictionary(Of String, Object), False)
                     Case 3 : Rpc(data)
                     Case 6 : Done(&HFD, &H20, 0, 0)
+                    Case 14 : Transaction(data)
                     Case Else : ErrorTok(40000, $"The stand-in does not support TDS message type {type}.") : Done(&HFD, 2, 0, 0)
                 End Select
                 Flush()
@@ -176,6 +178,26 @@ Public Class TdsSession
             Return
         End If
         Exec(CStr(values(0)), prms, True)
+    End Sub
+
+    ' A transaction manager request: begin (5), commit (7) or rollback (8) of a local transaction,
+    ' run as the same statement on the catalog's SQLite connection.
+    Private Sub Transaction(d As Byte())
+        Dim request = BitConverter.ToUInt16(d, SkipHeaders(d))
+        If Eng Is Nothing OrElse (request <> 5 AndAlso request <> 7 AndAlso request <> 8) OrElse (request = 5) = InTransaction Then
+            ErrorTok(3902, $"The transaction request {request} has no transaction to act on.") : Done(&HFD, 2, 0, 0)
+            Return
+        End If
+        Using cmd = Eng.Conn.CreateCommand()
+            cmd.CommandText = If(request = 5, "BEGIN", If(request = 7, "COMMIT", "ROLLBACK"))
+            cmd.ExecuteNonQuery()
+        End Using
+        InTransaction = request = 5
+        ' ENVCHANGE 8 gives the new transaction's descriptor; 9 and 10 name the one that ended.
+        Dim descriptor = BitConverter.GetBytes(CLng(Spid))
+        B(&HE3) : U16(11)
+        If request = 5 Then B(8) : B(8) : W(descriptor) : B(0) Else B(If(request = 7, 9, 10)) : B(0) : B(8) : W(descriptor)
+        Done(&HFD, 0, 0, 0)
     End Sub
 
     ' Reads one typed RPC parameter value (TYPE_INFO then the value) and moves p past it.
