@@ -152,11 +152,11 @@ Partial Public Class FrmDemirbas
             Komut.CommandText = "select * from " & IslemlerDemirbas.ObredexName & "..TIK_TDEMKART where DEMID='" & Id & "'"
             Dim Okuyucu As SqlDataReader
             Okuyucu = Komut.ExecuteReader
+            ' A NULL column reads as Nothing: its date editor stays empty, CInt, CShort and CDec
+            ' give 0, and no depreciation type is chosen, as in Yeni.
+            Dim Deger = Function(ad As String) If(IsDBNull(Okuyucu(ad)), Nothing, Okuyucu(ad))
             If Okuyucu.Read Then
-                ' A NULL column gives an empty string, and CInt or CDate of an empty string
-                ' throws. The catch then reports the error with only the fields above already
-                ' filled.
-                txtcbDurum.SelectedIndex = CInt(Okuyucu("DEMDURUM").ToString)
+                txtcbDurum.SelectedIndex = CInt(Deger("DEMDURUM"))
                 txtDemirbasNo.Text = Okuyucu("DEMNO").ToString
                 txtDemirbasCinsi.Text = Okuyucu("DEMCINS").ToString
                 txtCbBirim.Text = Okuyucu("DEMBIRIM").ToString
@@ -165,15 +165,13 @@ Partial Public Class FrmDemirbas
                 txtMarka.Text = Okuyucu("DEMMARKA").ToString
                 txtModel.Text = Okuyucu("DEMMODEL").ToString
                 txtCbMensei.Text = Okuyucu("DEMMENSEI").ToString
-                ' An empty DEMGARANTISURE stops the load here. The same holds for every CDate and
-                ' CDec conversion below.
-                txtGarantiSuresi.EditValue = CDate(Okuyucu("DEMGARANTISURE").ToString)
-                txtdtGirisTarih.EditValue = CDate(Okuyucu("DEMGIRISTAR").ToString)
-                txtCbAmortismanTuru.SelectedIndex = CInt(Okuyucu("DEMAMORTUR").ToString)
-                txtAmortisman.EditValue = CDec(Okuyucu("DEMAMORYUZDE").ToString)
-                txtAmortismanSuresi.EditValue = CInt(Okuyucu("DEMAMORSURE").ToString)
-                txtAmortismanBitis.EditValue = CInt(Okuyucu("DEMAMORBITIS").ToString)
-                txtAmartismanDonemiGRP.EditValue = CShort(Okuyucu("DEMAMORDONEM").ToString)
+                txtGarantiSuresi.EditValue = Deger("DEMGARANTISURE")
+                txtdtGirisTarih.EditValue = Deger("DEMGIRISTAR")
+                txtCbAmortismanTuru.SelectedIndex = CInt(If(Deger("DEMAMORTUR"), -1))
+                txtAmortisman.EditValue = CDec(Deger("DEMAMORYUZDE"))
+                txtAmortismanSuresi.EditValue = CInt(Deger("DEMAMORSURE"))
+                txtAmortismanBitis.EditValue = CInt(Deger("DEMAMORBITIS"))
+                txtAmartismanDonemiGRP.EditValue = CShort(Deger("DEMAMORDONEM"))
                 txtAciklama1.Text = Okuyucu("DEMACIK1").ToString
                 txtAcikalama2.Text = Okuyucu("DEMACIK2").ToString
                 txtAciklama3.Text = Okuyucu("DEMACIK3").ToString
@@ -183,22 +181,22 @@ Partial Public Class FrmDemirbas
                 txtOzelKod4.Text = Okuyucu("DEMOZKOD4").ToString
                 txtOzelKod5.Text = Okuyucu("DEMOZKOD5").ToString
                 txtOzellikler.Text = Okuyucu("DEMOZELLIK").ToString
-                txtdtAlimTarih.EditValue = CDate(Okuyucu("DEMALIMTAR").ToString)
+                txtdtAlimTarih.EditValue = Deger("DEMALIMTAR")
                 txtAlisFaturaNo.Text = Okuyucu("DEMALIMEVRAKNO").ToString
                 txtAlisCariKodu.Text = Okuyucu("DEMALIMCARKOD").ToString
                 txtAlisCariAdi.Text = Okuyucu("DEMALIMCARUNVAN").ToString
-                txtAlisfiyati.EditValue = CDec(Okuyucu("DEMALIMFIYTUTAR").ToString)
-                txtAlimKDV.EditValue = CDec(Okuyucu("DEMALIMKDVYUZ").ToString)
-                txtAlisKDVtutari.EditValue = CDec(Okuyucu("DEMALIMKDVTUT").ToString)
-                txtAlisGenelToplam.EditValue = CDec(Okuyucu("DEMALIMGENTOP").ToString)
-                txtSatisTarihi.EditValue = CDate(Okuyucu("DEMSATTAR").ToString)
+                txtAlisfiyati.EditValue = CDec(Deger("DEMALIMFIYTUTAR"))
+                txtAlimKDV.EditValue = CDec(Deger("DEMALIMKDVYUZ"))
+                txtAlisKDVtutari.EditValue = CDec(Deger("DEMALIMKDVTUT"))
+                txtAlisGenelToplam.EditValue = CDec(Deger("DEMALIMGENTOP"))
+                txtSatisTarihi.EditValue = Deger("DEMSATTAR")
                 txtSatisFaturaNo.Text = Okuyucu("DEMSATEVRAKNO").ToString
                 txtSatisCariKod.Text = Okuyucu("DEMSATCARKOD").ToString
                 txtSatisCariAdi.Text = Okuyucu("DEMSATCARUNVAN").ToString
-                txtSatisFiyat.EditValue = CDec(Okuyucu("DEMSATFIYTUTAR").ToString)
-                txtSatisKDV.EditValue = CDec(Okuyucu("DEMSATKDVYUZ").ToString)
-                txtSatisKDVTutari.EditValue = CDec(Okuyucu("DEMSATKDVTUT").ToString)
-                txtSatisGenelToplam.EditValue = CDec(Okuyucu("DEMSATGENTOP").ToString)
+                txtSatisFiyat.EditValue = CDec(Deger("DEMSATFIYTUTAR"))
+                txtSatisKDV.EditValue = CDec(Deger("DEMSATKDVYUZ"))
+                txtSatisKDVTutari.EditValue = CDec(Deger("DEMSATKDVTUT"))
+                txtSatisGenelToplam.EditValue = CDec(Deger("DEMSATGENTOP"))
                 ' A non-empty txtKayitNo is what makes the save handler take the update path.
                 txtKayitNo.Text = Id.ToString
                 Call demirbaslist(CInt(txtKayitNo.Text))
@@ -246,9 +244,11 @@ Partial Public Class FrmDemirbas
                 Dim KmtZimmetSil As SqlCommand
                 KmtZimmetSil = New SqlCommand
                 KmtZimmetSil.Connection = Baglan
-                ' Assignment rows are replaced as a whole. Every row for this record is deleted
-                ' first, then each grid row is inserted again. If an insert throws, the loop stops
-                ' at that row and the error is shown.
+                ' Assignment rows are replaced as a whole, in one transaction. Every row for this
+                ' record is deleted first, then each grid row is inserted again. If an insert
+                ' throws, the loop stops at that row, the error is shown and closing the connection
+                ' rolls the delete back.
+                KmtZimmetSil.Transaction = Baglan.BeginTransaction()
                 KmtZimmetSil.CommandText = "DELETE FROM " & IslemlerDemirbas.ObredexName & "..TIK_TDEMZIMMET WHERE DEMZIMDEMID = @DEMZIMDEMID"
                 KmtZimmetSil.Parameters.AddWithValue("@DEMZIMDEMID", txtKayitNo.Text)
                 KmtZimmetSil.ExecuteNonQuery()
@@ -274,9 +274,11 @@ Partial Public Class FrmDemirbas
                     KmtZimmetSil.Parameters.AddWithValue("@DEMZIMACIKLAMA", GridView1.GetRowCellValue(i, "DEMZIMACIKLAMA").ToString)
                     KmtZimmetSil.ExecuteNonQuery()
                 Next
+                KmtZimmetSil.Transaction.Commit()
 
             End If
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub

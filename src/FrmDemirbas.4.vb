@@ -92,9 +92,11 @@ Partial Class FrmDemirbas
             Dim da As New SqlDataAdapter(sqlcom)
             sqlcom.CommandText = "select * from " & ObredexName & "..TIK_TDEMZIMMET WHERE DEMZIMDEMID = @id"
             sqlcom.Parameters.AddWithValue("@id", If(id, ""))
-            ' Fill adds to whatever DtZimmet already holds, because the table is not cleared here.
-            ' DtZimmet must already exist.
+            ' Fill adds to the rows already in the table, so it is cleared first. DtZimmet must
+            ' already exist.
+            DtZimmet.Rows.Clear()
             da.Fill(DtZimmet)
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Me.GridControl1.DataSource = DtZimmet
         Catch ex As Exception
             Msg.Hata(ex)
@@ -140,15 +142,15 @@ Partial Class FrmDemirbas
                   txtZimTeslimEden.EditValue, txtZimAcik.Text)
 
             Else
-                ' The handle saved on double-click is used directly as a DataTable row index. This
-                ' assumes the grid shows rows in table order.
+                ' The handle saved on double-click is the grid's row handle, so the grid gives the
+                ' DataTable row behind it, whatever the grid's sort order.
                 Dim iIndex As Integer = CType(txtZimHandle.Text.Trim, Integer)
 
-                DtZimmet.Rows(iIndex).Item("DEMZIMDEMID") = If(txtKayitNo.Text = "", 0, txtKayitNo.Text)
-                DtZimmet.Rows(iIndex).Item("DEMZIMPERID") = txtZimTeslimAlan.EditValue
-                DtZimmet.Rows(iIndex).Item("DEMZIMTAR") = txtZimTar.EditValue
-                DtZimmet.Rows(iIndex).Item("DEMZIMTESEDEN") = txtZimTeslimEden.EditValue
-                DtZimmet.Rows(iIndex).Item("DEMZIMACIKLAMA") = txtZimAcik.Text
+                GridView1.GetDataRow(iIndex).Item("DEMZIMDEMID") = If(txtKayitNo.Text = "", 0, txtKayitNo.Text)
+                GridView1.GetDataRow(iIndex).Item("DEMZIMPERID") = txtZimTeslimAlan.EditValue
+                GridView1.GetDataRow(iIndex).Item("DEMZIMTAR") = txtZimTar.EditValue
+                GridView1.GetDataRow(iIndex).Item("DEMZIMTESEDEN") = txtZimTeslimEden.EditValue
+                GridView1.GetDataRow(iIndex).Item("DEMZIMACIKLAMA") = txtZimAcik.Text
 
             End If
             ' After AcceptChanges the added or edited rows count as unchanged, so a later adapter
@@ -323,6 +325,7 @@ Partial Class FrmDemirbas
 
                     End If
                 Else
+                    If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Dim CariLists As New FrmListCarKart(True)
                     CariLists.txtAra.Text = TryCast(sender, ButtonEdit).Text.Trim
                     If CariLists.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -442,8 +445,11 @@ Partial Class FrmDemirbas
 
     Private Sub btnFotoSil_Click(sender As Object, e As EventArgs) Handles btnFotoSil.Click
         Try
-            ' With no images, the current index is invalid and the error goes to Msg.Hata.
+            ' With no images, the current index is invalid and the error goes to Msg.Hata. The
+            ' removed image is disposed, which releases its file.
+            Dim Resim As Image = ımageSlider1.Images(ımageSlider1.CurrentImageIndex)
             ımageSlider1.Images.RemoveAt(ımageSlider1.CurrentImageIndex)
+            Resim.Dispose()
         Catch ex As Exception
             Msg.Hata(ex)
         End Try

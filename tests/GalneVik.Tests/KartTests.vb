@@ -209,7 +209,8 @@ Public Class KartTests
         Assert.Equal(1, ZimmetSayisi(Alan(no, "DEMID")))
     End Sub
 
-    ' Assignments are added, edited by double-click, cleared, deleted after a prompt, and rewritten on save.
+    ' Assignments are added, edited by double-click (the grid sorted by its header), cleared,
+    ' deleted after a prompt, and rewritten on save.
     <Fact>
     Public Sub Zimmet_eklenir_duzenlenir_silinir_ve_kaydedilir()
         Dim no = YeniNo()
@@ -222,7 +223,9 @@ Public Class KartTests
                 Assert.Contains("Kayıt Listeye Eklendi.", Mesajlar)
                 Assert.Equal({"bir", "iki"}, Notlar(kart))
                 Assert.Null(kart.txtZimTeslimAlan.EditValue)
-                kart.GridView1.FocusedRowHandle = 1
+                Dim tablo = kart.GridControl1.Controls.OfType(Of DataGridView).Single
+                tablo.Sort(tablo.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "DEMZIMACIKLAMA"), ComponentModel.ListSortDirection.Descending)
+                kart.GridView1.FocusedRowHandle = 0
                 Tetikle(kart.GridControl1, "OnDoubleClick", EventArgs.Empty)
                 Assert.Equal("iki", kart.txtZimAcik.Text)
                 Assert.Equal("Mehmet Kaya", kart.txtZimTeslimAlan.Text)
@@ -231,7 +234,7 @@ Public Class KartTests
                 kart.txtZimAcik.Text = "iki düzelt"
                 kart.txtZimTeslimEden.Text = "Ayşe Demir"
                 Tetikle(kart.btnZimmetEkle, "OnClick", EventArgs.Empty)
-                Assert.Equal({"bir", "iki düzelt"}, Notlar(kart))
+                Assert.Equal({"iki düzelt", "bir"}, Notlar(kart))
                 kart.txtZimAcik.Text = "yarım"
                 kart.txtZimTeslimAlan.Text = "Ali Yılmaz"
                 Tetikle(kart.btnZimmetYeni, "OnClick", EventArgs.Empty)
@@ -243,7 +246,7 @@ Public Class KartTests
                 Cevaplar.Enqueue(DialogResult.Cancel)
                 kart.secButonSil.RaiseButtonClick(New ButtonPressedEventArgs(kart.secButonSil.Buttons(0)))
                 Assert.Equal(2, kart.GridView1.DataRowCount)
-                kart.GridView1.FocusedRowHandle = 0
+                kart.GridView1.FocusedRowHandle = 1
                 kart.secButonSil.RaiseButtonClick(New ButtonPressedEventArgs(kart.secButonSil.Buttons(0)))
                 Assert.Equal(2, Mesajlar.Count)
                 Assert.Equal({"iki düzelt"}, Notlar(kart))
@@ -287,7 +290,9 @@ Public Class KartTests
         Assert.Equal(1, CInt(Alan(no, "DEMAMORDONEM")))
     End Sub
 
-    ' The number's button opens the asset picker; the picked card loads with its assignments.
+    ' The number's button opens the asset picker; the picked card loads with its assignments, also
+    ' one written elsewhere with NULL dates and amounts. Saving it, an assignment with no date fails
+    ' and leaves its assignment rows as they were.
     <Fact>
     Public Sub Numara_butonu_secilen_karti_zimmetleriyle_yukler()
         Dim no = YeniNo()
@@ -311,6 +316,23 @@ Public Class KartTests
                 Assert.Equal(Alan(no, "DEMID").ToString, bos.txtKayitNo.Text)
                 Assert.Equal("869123", bos.txtBarkod.Text)
                 Assert.Equal({"seçilen"}, Notlar(bos))
+                Dim eksikNo = YeniNo()
+                Dim eksik = CInt(Sorgu("INSERT INTO TIK_TDEMKART (DEMDURUM, DEMNO, DEMCINS) VALUES (1, @p0, 'Masa'); SELECT SCOPE_IDENTITY()", eksikNo))
+                Dim zimmetEkle = "INSERT INTO TIK_TDEMZIMMET (DEMZIMDEMID, DEMZIMPERID, DEMZIMTAR, DEMZIMTESEDEN, DEMZIMACIKLAMA) VALUES (@p0, 1, @p1, 2, @p2)"
+                Sorgu(zimmetEkle, eksik, "20240201", "eski")
+                Sorgu(zimmetEkle, eksik, DBNull.Value, "tarihsiz")
+                Adimlar.Enqueue(Sub(f As Form)
+                    Dim liste = DirectCast(f, FrmListDemirbas)
+                    liste.txtAra.Text = eksikNo
+                    Sec(liste.GridControl1, 0)
+                End Sub)
+                Mesajlar.Clear()
+                bos.txtDemirbasNo.PerformClick(bos.txtDemirbasNo.Properties.Buttons(0))
+                Assert.Empty(Mesajlar)
+                Assert.Null(bos.txtSatisTarihi.EditValue)
+                Assert.Equal({"eski", "tarihsiz"}, Notlar(bos))
+                bos.btnKaydet.PerformClick()
+                Assert.Equal(2, ZimmetSayisi(eksik))
                 bos.Close()
             End Sub)
     End Sub
