@@ -15,7 +15,7 @@ Public Class FrmListDemirbas
     Public FormDialog As Boolean = False
     Public Baglan As New SqlConnection(Islemler.Command.Connection.ConnectionString)
     Public Msg As New Obredex.Editors.Messages(Islemler.ApplicationName)
-    Private f As New FrmDemirbas()
+    Private f As FrmDemirbas
     Public Sub New(Optional ByVal _FormDialog As Boolean = False)
 
         ' Bu çağrı Windows Form Tasarımcısı için gereklidir.
@@ -54,7 +54,7 @@ Public Class FrmListDemirbas
 
             Obredex.Data.DataFill.View(Islemler.Command, GridControl1)
         Catch ex As Exception
-
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -89,6 +89,7 @@ Public Class FrmListDemirbas
                 Dim frm As New FrmDemirbas()
                 frm.Eski(CInt((GridView1.GetFocusedRowCellValue("DEMID")).ToString))
                 frm.ShowDialog()
+                frm.Dispose()
             End If
         Catch ex As Exception
 
@@ -138,6 +139,7 @@ Public Class FrmListDemirbas
             Dim frm As New FrmDemirbas()
             frm.Yeni()
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
 
         End Try

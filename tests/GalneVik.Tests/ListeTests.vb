@@ -64,6 +64,15 @@ Public Class ListeTests
                 liste.txtAra.Text = "MasaB" & u
                 Assert.Empty(Idler(liste))
                 Assert.Empty(Mesajlar)
+                ' A query that fails, here on an unreachable server, shows its error.
+                Dim baglanti = Islemler.Command.Connection
+                Islemler.Command.Connection = New SqlClient.SqlConnection(New SqlClient.SqlConnectionStringBuilder(baglanti.ConnectionString) With {.DataSource = "127.0.0.1,1", .ConnectTimeout = 2}.ToString)
+                Try
+                    liste.txtAra.Text = u
+                Finally
+                    Islemler.Command.Connection = baglanti
+                End Try
+                Assert.Single(Mesajlar)
                 liste.Close()
             End Sub)
     End Sub
