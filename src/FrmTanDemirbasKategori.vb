@@ -133,6 +133,7 @@ Public Class FrmTanDemirbasKategori
                 If say <> 0 Then
                     Msg.Mesaj("Kategori Adı Daha Önce Kullanılmıştır...", True)
                     txtAciklama.Focus()
+                    Baglan.Close()
                     Exit Sub
                 End If
                 cmd.CommandText = " INSERT INTO " & ObredexName & "..TIK_TDEMKATEGORI(DEMKATACIK) VALUES(@Aciklama)"
@@ -151,6 +152,7 @@ Public Class FrmTanDemirbasKategori
                 If say <> 0 Then
                     Msg.Mesaj("Kategori Adı Daha Önce Kullanılmıştır...", True)
                     txtAciklama.Focus()
+                    Baglan.Close()
 
                     Exit Sub
                 End If

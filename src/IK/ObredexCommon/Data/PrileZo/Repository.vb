@@ -98,10 +98,10 @@ Namespace IK.ObredexCommon.Data.PrileZo
         Public Class Personel
             Inherits DataTable
             Public Sub New(Con As SqlConnection, Catalog As String)
+                Dim sqlcon As New SqlConnection
                 Try
                     ' Only the connection string is read from Con, so the caller's connection is
                     ' not opened, closed or otherwise changed.
-                    Dim sqlcon As New SqlConnection
                     sqlcon.ConnectionString = Con.ConnectionString
                     If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                     sqlcon.Open()
@@ -117,6 +117,8 @@ Namespace IK.ObredexCommon.Data.PrileZo
                     adpt.Fill(Me)
                     If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                 Catch ex As Exception
+                    ' A failed query closes the connection too.
+                    sqlcon.Close()
                     Throw
                 End Try
             End Sub
@@ -125,8 +127,8 @@ Namespace IK.ObredexCommon.Data.PrileZo
         Public Class Envanter
             Inherits DataTable
             Public Sub New(Con As SqlConnection, Catalog As String)
+                Dim sqlcon As New SqlConnection
                 Try
-                    Dim sqlcon As New SqlConnection
                     sqlcon.ConnectionString = Con.ConnectionString
                     If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                     sqlcon.Open()
@@ -137,6 +139,7 @@ Namespace IK.ObredexCommon.Data.PrileZo
                     adpt.Fill(Me)
                     If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                 Catch ex As Exception
+                    sqlcon.Close()
                     Throw
                 End Try
             End Sub
@@ -146,8 +149,8 @@ Namespace IK.ObredexCommon.Data.PrileZo
         Public Class Kategori
             Inherits DataTable
             Public Sub New(Con As SqlConnection, Catalog As String)
+                Dim sqlcon As New SqlConnection
                 Try
-                    Dim sqlcon As New SqlConnection
                     sqlcon.ConnectionString = Con.ConnectionString
                     If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                     sqlcon.Open()
@@ -158,6 +161,7 @@ Namespace IK.ObredexCommon.Data.PrileZo
                     adpt.Fill(Me)
                     If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                 Catch ex As Exception
+                    sqlcon.Close()
                     Throw
                 End Try
             End Sub
