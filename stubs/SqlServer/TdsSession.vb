@@ -185,7 +185,7 @@ Public Class TdsSession
     Private Sub Transaction(d As Byte())
         Dim request = BitConverter.ToUInt16(d, SkipHeaders(d))
         If Eng Is Nothing OrElse (request <> 5 AndAlso request <> 7 AndAlso request <> 8) OrElse (request = 5) = InTransaction Then
-            ErrorTok(3902, $"The transaction request {request} has no transaction to act on.") : Done(&HFD, 2, 0, 0)
+            ErrorTok(3902, $"The transaction request {request} does not fit the session's transaction state.") : Done(&HFD, 2, 0, 0)
             Return
         End If
         Using cmd = Eng.Conn.CreateCommand()
