@@ -55,7 +55,7 @@ Partial Class FrmDemirbas
     Friend WithEvents txtCbMensei As DevExpress.XtraEditors.LookUpEdit
     Friend WithEvents LabelControl31 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents txtAciklama3 As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents txtAcikalama2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtAciklama2 As DevExpress.XtraEditors.TextEdit
     Friend WithEvents txtAciklama1 As DevExpress.XtraEditors.TextEdit
     Friend WithEvents txtMarka As DevExpress.XtraEditors.TextEdit
     Friend WithEvents LabelControl27 As DevExpress.XtraEditors.LabelControl
@@ -66,7 +66,7 @@ Partial Class FrmDemirbas
     Friend WithEvents XtraTabPage3 As DevExpress.XtraTab.XtraTabPage
     Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
     Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
-    Friend WithEvents ımageSlider1 As DevExpress.XtraEditors.Controls.ImageSlider
+    Friend WithEvents ImageSlider1 As DevExpress.XtraEditors.Controls.ImageSlider
     Friend WithEvents RibbonControl1 As DevExpress.XtraBars.Ribbon.RibbonControl
 
 End Class

@@ -142,7 +142,7 @@ Partial Class FrmDemirbas
         Me.txtCbKategori = New DevExpress.XtraEditors.LookUpEdit()
         Me.XtraTabControl1 = New DevExpress.XtraTab.XtraTabControl()
         Me.XtraTabPage1 = New DevExpress.XtraTab.XtraTabPage()
-        Me.txtAmartismanDonemiGRP = New DevExpress.XtraEditors.RadioGroup()
+        Me.txtAmortismanDonemiGRP = New DevExpress.XtraEditors.RadioGroup()
         Me.RibbonControl1 = New DevExpress.XtraBars.Ribbon.RibbonControl()
         Me.btnKaydet = New DevExpress.XtraBars.BarButtonItem()
         Me.btnKaydetYeni = New DevExpress.XtraBars.BarButtonItem()
@@ -171,7 +171,7 @@ Partial Class FrmDemirbas
         Me.LabelControl15 = New DevExpress.XtraEditors.LabelControl()
         Me.LabelControl31 = New DevExpress.XtraEditors.LabelControl()
         Me.txtAciklama3 = New DevExpress.XtraEditors.TextEdit()
-        Me.txtAcikalama2 = New DevExpress.XtraEditors.TextEdit()
+        Me.txtAciklama2 = New DevExpress.XtraEditors.TextEdit()
         Me.txtAciklama1 = New DevExpress.XtraEditors.TextEdit()
         Me.txtAmortismanBitis = New DevExpress.XtraEditors.TextEdit()
         Me.txtAmortismanSuresi = New DevExpress.XtraEditors.TextEdit()
@@ -217,7 +217,7 @@ Partial Class FrmDemirbas
         Me.LabelControl39 = New DevExpress.XtraEditors.LabelControl()
         Me.XtraTabPage4 = New DevExpress.XtraTab.XtraTabPage()
         Me.PanelControl1 = New DevExpress.XtraEditors.PanelControl()
-        Me.ımageSlider1 = New DevExpress.XtraEditors.Controls.ImageSlider()
+        Me.ImageSlider1 = New DevExpress.XtraEditors.Controls.ImageSlider()
         Me.PanelControl2 = New DevExpress.XtraEditors.PanelControl()
         Me.btnFotoEkle = New DevExpress.XtraEditors.SimpleButton()
         Me.btnFotoSil = New DevExpress.XtraEditors.SimpleButton()
@@ -257,7 +257,7 @@ Partial Class FrmDemirbas
         CType(Me.XtraTabControl1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.XtraTabControl1.SuspendLayout()
         Me.XtraTabPage1.SuspendLayout()
-        CType(Me.txtAmartismanDonemiGRP.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtAmortismanDonemiGRP.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RibbonControl1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtOzelKod5.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtOzelKod4.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -267,7 +267,7 @@ Partial Class FrmDemirbas
         CType(Me.txtCbMensei.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtCbAmortismanTuru.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtAciklama3.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.txtAcikalama2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtAciklama2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtAciklama1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtAmortismanBitis.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtAmortismanSuresi.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -297,7 +297,7 @@ Partial Class FrmDemirbas
         CType(Me.txtZimTeslimAlan.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PanelControl1.SuspendLayout()
-        CType(Me.ımageSlider1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ImageSlider1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PanelControl2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PanelControl2.SuspendLayout()
         CType(Me.BehaviorManager1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -862,7 +862,7 @@ Partial Class FrmDemirbas
         '
         'XtraTabPage1
         '
-        Me.XtraTabPage1.Controls.Add(Me.txtAmartismanDonemiGRP)
+        Me.XtraTabPage1.Controls.Add(Me.txtAmortismanDonemiGRP)
         Me.XtraTabPage1.Controls.Add(Me.txtOzelKod5)
         Me.XtraTabPage1.Controls.Add(Me.txtOzelKod4)
         Me.XtraTabPage1.Controls.Add(Me.txtOzelKod2)
@@ -888,7 +888,7 @@ Partial Class FrmDemirbas
         Me.XtraTabPage1.Controls.Add(Me.txtDemirbasCinsi)
         Me.XtraTabPage1.Controls.Add(Me.LabelControl20)
         Me.XtraTabPage1.Controls.Add(Me.txtAciklama3)
-        Me.XtraTabPage1.Controls.Add(Me.txtAcikalama2)
+        Me.XtraTabPage1.Controls.Add(Me.txtAciklama2)
         Me.XtraTabPage1.Controls.Add(Me.txtAciklama1)
         Me.XtraTabPage1.Controls.Add(Me.txtAmortismanBitis)
         Me.XtraTabPage1.Controls.Add(Me.txtAmortismanSuresi)
@@ -919,15 +919,15 @@ Partial Class FrmDemirbas
         Me.XtraTabPage1.Size = New System.Drawing.Size(620, 593)
         Me.XtraTabPage1.Text = "Demirbaş Bilgileri"
         '
-        'txtAmartismanDonemiGRP
+        'txtAmortismanDonemiGRP
         '
-        Me.txtAmartismanDonemiGRP.EnterMoveNextControl = True
-        Me.txtAmartismanDonemiGRP.Location = New System.Drawing.Point(112, 377)
-        Me.txtAmartismanDonemiGRP.MenuManager = Me.RibbonControl1
-        Me.txtAmartismanDonemiGRP.Name = "txtAmartismanDonemiGRP"
-        Me.txtAmartismanDonemiGRP.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(CType(1%, Short), "Aylık"), New DevExpress.XtraEditors.Controls.RadioGroupItem(CType(2%, Short), "3 Aylık"), New DevExpress.XtraEditors.Controls.RadioGroupItem(CType(3%, Short), "Yıllık")})
-        Me.txtAmartismanDonemiGRP.Size = New System.Drawing.Size(493, 24)
-        Me.txtAmartismanDonemiGRP.TabIndex = 15
+        Me.txtAmortismanDonemiGRP.EnterMoveNextControl = True
+        Me.txtAmortismanDonemiGRP.Location = New System.Drawing.Point(112, 377)
+        Me.txtAmortismanDonemiGRP.MenuManager = Me.RibbonControl1
+        Me.txtAmortismanDonemiGRP.Name = "txtAmortismanDonemiGRP"
+        Me.txtAmortismanDonemiGRP.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(CType(1%, Short), "Aylık"), New DevExpress.XtraEditors.Controls.RadioGroupItem(CType(2%, Short), "3 Aylık"), New DevExpress.XtraEditors.Controls.RadioGroupItem(CType(3%, Short), "Yıllık")})
+        Me.txtAmortismanDonemiGRP.Size = New System.Drawing.Size(493, 24)
+        Me.txtAmortismanDonemiGRP.TabIndex = 15
         '
         'RibbonControl1
         '
@@ -1188,13 +1188,13 @@ Partial Class FrmDemirbas
         Me.txtAciklama3.Size = New System.Drawing.Size(493, 20)
         Me.txtAciklama3.TabIndex = 18
         '
-        'txtAcikalama2
+        'txtAciklama2
         '
-        Me.txtAcikalama2.EnterMoveNextControl = True
-        Me.txtAcikalama2.Location = New System.Drawing.Point(112, 434)
-        Me.txtAcikalama2.Name = "txtAcikalama2"
-        Me.txtAcikalama2.Size = New System.Drawing.Size(493, 20)
-        Me.txtAcikalama2.TabIndex = 17
+        Me.txtAciklama2.EnterMoveNextControl = True
+        Me.txtAciklama2.Location = New System.Drawing.Point(112, 434)
+        Me.txtAciklama2.Name = "txtAciklama2"
+        Me.txtAciklama2.Size = New System.Drawing.Size(493, 20)
+        Me.txtAciklama2.TabIndex = 17
         '
         'txtAciklama1
         '
@@ -1643,7 +1643,7 @@ Partial Class FrmDemirbas
         'PanelControl1
         '
         Me.PanelControl1.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-        Me.PanelControl1.Controls.Add(Me.ımageSlider1)
+        Me.PanelControl1.Controls.Add(Me.ImageSlider1)
         Me.PanelControl1.Controls.Add(Me.PanelControl2)
         Me.PanelControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelControl1.Location = New System.Drawing.Point(622, 158)
@@ -1652,15 +1652,15 @@ Partial Class FrmDemirbas
         Me.PanelControl1.Size = New System.Drawing.Size(548, 637)
         Me.PanelControl1.TabIndex = 1
         '
-        'ımageSlider1
+        'ImageSlider1
         '
-        Me.ımageSlider1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ımageSlider1.LayoutMode = DevExpress.Utils.Drawing.ImageLayoutMode.Squeeze
-        Me.ımageSlider1.Location = New System.Drawing.Point(7, 7)
-        Me.ımageSlider1.Name = "ımageSlider1"
-        Me.ımageSlider1.Size = New System.Drawing.Size(534, 573)
-        Me.ımageSlider1.TabIndex = 0
-        Me.ımageSlider1.Text = "ımageSlider1"
+        Me.ImageSlider1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ImageSlider1.LayoutMode = DevExpress.Utils.Drawing.ImageLayoutMode.Squeeze
+        Me.ImageSlider1.Location = New System.Drawing.Point(7, 7)
+        Me.ImageSlider1.Name = "ImageSlider1"
+        Me.ImageSlider1.Size = New System.Drawing.Size(534, 573)
+        Me.ImageSlider1.TabIndex = 0
+        Me.ImageSlider1.Text = "ImageSlider1"
         '
         'PanelControl2
         '
@@ -1749,7 +1749,7 @@ Partial Class FrmDemirbas
         Me.XtraTabControl1.ResumeLayout(False)
         Me.XtraTabPage1.ResumeLayout(False)
         Me.XtraTabPage1.PerformLayout()
-        CType(Me.txtAmartismanDonemiGRP.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtAmortismanDonemiGRP.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RibbonControl1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtOzelKod5.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtOzelKod4.Properties, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1759,7 +1759,7 @@ Partial Class FrmDemirbas
         CType(Me.txtCbMensei.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtCbAmortismanTuru.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtAciklama3.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.txtAcikalama2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtAciklama2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtAciklama1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtAmortismanBitis.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtAmortismanSuresi.Properties, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1790,7 +1790,7 @@ Partial Class FrmDemirbas
         CType(Me.txtZimTeslimAlan.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PanelControl1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PanelControl1.ResumeLayout(False)
-        CType(Me.ımageSlider1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ImageSlider1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PanelControl2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PanelControl2.ResumeLayout(False)
         CType(Me.BehaviorManager1, System.ComponentModel.ISupportInitialize).EndInit()

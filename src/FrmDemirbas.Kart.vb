@@ -86,9 +86,9 @@ Partial Public Class FrmDemirbas
             txtAmortismanSuresi.EditValue = CInt(0)
             txtAmortismanBitis.EditValue = CInt(0)
             ' A new record starts on the third option of the group.
-            txtAmartismanDonemiGRP.SelectedIndex = 2
+            txtAmortismanDonemiGRP.SelectedIndex = 2
             txtAciklama1.Text = ""
-            txtAcikalama2.Text = ""
+            txtAciklama2.Text = ""
             txtAciklama3.Text = ""
             txtOzellikler.Text = ""
             txtOzelKod1.Text = ""
@@ -171,9 +171,9 @@ Partial Public Class FrmDemirbas
                 txtAmortisman.EditValue = CDec(Deger("DEMAMORYUZDE"))
                 txtAmortismanSuresi.EditValue = CInt(Deger("DEMAMORSURE"))
                 txtAmortismanBitis.EditValue = CInt(Deger("DEMAMORBITIS"))
-                txtAmartismanDonemiGRP.EditValue = CShort(Deger("DEMAMORDONEM"))
+                txtAmortismanDonemiGRP.EditValue = CShort(Deger("DEMAMORDONEM"))
                 txtAciklama1.Text = Okuyucu("DEMACIK1").ToString
-                txtAcikalama2.Text = Okuyucu("DEMACIK2").ToString
+                txtAciklama2.Text = Okuyucu("DEMACIK2").ToString
                 txtAciklama3.Text = Okuyucu("DEMACIK3").ToString
                 txtOzelKod1.Text = Okuyucu("DEMOZKOD1").ToString
                 txtOzelKod2.Text = Okuyucu("DEMOZKOD2").ToString

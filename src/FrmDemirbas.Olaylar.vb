@@ -211,7 +211,7 @@ Partial Class FrmDemirbas
         End Try
     End Sub
 
-    Private Sub SimpleButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZimmetYeni.Click
+    Private Sub btnZimmetYeni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZimmetYeni.Click
         Try
             YeniZimmet()
         Catch ex As Exception
@@ -291,14 +291,14 @@ Partial Class FrmDemirbas
 
     Sub CariGetir(sender As Object)
         Try
-            Dim txtAciklama As DevExpress.XtraEditors.TextEdit
+            Dim txtCariAdi As DevExpress.XtraEditors.TextEdit
 
             ' The sender's name decides which title box gets filled, so a renamed sales code
             ' editor would write into the purchase title.
-            txtAciklama = If(TryCast(sender, ButtonEdit).Name = "txtSatisCariKod", txtSatisCariAdi, txtAlisCariAdi)
+            txtCariAdi = If(TryCast(sender, ButtonEdit).Name = "txtSatisCariKod", txtSatisCariAdi, txtAlisCariAdi)
 
             If TryCast(sender, ButtonEdit).Text.Trim = "" Then
-                txtAciklama.Text = ""
+                txtCariAdi.Text = ""
             Else
 
                 If Baglan.State = ConnectionState.Open Then Baglan.Close()
@@ -316,7 +316,7 @@ Partial Class FrmDemirbas
                     Dim rd As SqlDataReader = sqlcmd.ExecuteReader
                     If rd.Read Then
                         TryCast(sender, ButtonEdit).Text = rd("CARKOD").ToString.Trim
-                        txtAciklama.Text = rd("CARUNVAN").ToString.Trim
+                        txtCariAdi.Text = rd("CARUNVAN").ToString.Trim
                         rd.Close()
                         If Baglan.State = ConnectionState.Open Then Baglan.Close()
                     Else
@@ -330,7 +330,7 @@ Partial Class FrmDemirbas
                     CariLists.txtAra.Text = TryCast(sender, ButtonEdit).Text.Trim
                     If CariLists.ShowDialog = Windows.Forms.DialogResult.OK Then
                         TryCast(sender, ButtonEdit).Text = CariLists.Result.Item(0).CarKod.Trim
-                        txtAciklama.Text = CariLists.Result.Item(0).Unvan1.Trim
+                        txtCariAdi.Text = CariLists.Result.Item(0).Unvan1.Trim
                     End If
                 End If
             End If
@@ -357,12 +357,12 @@ Partial Class FrmDemirbas
             ' An empty rate or price counts as 0, and non-numeric text throws, which Msg.Hata
             ' shows.
             OranBuyuk = If(txtAlimKDV.EditValue Is Nothing, 0, txtAlimKDV.EditValue)
-            Dim Oran As Decimal = If(txtAlisfiyati.EditValue Is Nothing, 0, txtAlisfiyati.EditValue)
+            Dim Fiyat As Decimal = If(txtAlisfiyati.EditValue Is Nothing, 0, txtAlisfiyati.EditValue)
 
             ' Price 1000 at rate 18 gives tax 1000*18/100 = 180. The total is 1000*1.18 = 1180.
-            txtAlisKDVtutari.EditValue = Oran * OranBuyuk / 100
+            txtAlisKDVtutari.EditValue = Fiyat * OranBuyuk / 100
             OranBuyuk = (OranBuyuk / 100) + 1
-            txtAlisGenelToplam.EditValue = Oran * OranBuyuk
+            txtAlisGenelToplam.EditValue = Fiyat * OranBuyuk
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
@@ -373,17 +373,17 @@ Partial Class FrmDemirbas
             ' Same calculation as the purchase side: price 500 at rate 8 gives tax 40 and a total
             ' of 540.
             OranBuyuk = If(txtSatisKDV.EditValue Is Nothing, 0, txtSatisKDV.EditValue)
-            Dim Oran As Decimal = If(txtSatisFiyat.EditValue Is Nothing, 0, txtSatisFiyat.EditValue)
+            Dim Fiyat As Decimal = If(txtSatisFiyat.EditValue Is Nothing, 0, txtSatisFiyat.EditValue)
 
-            txtSatisKDVTutari.EditValue = Oran * OranBuyuk / 100
+            txtSatisKDVTutari.EditValue = Fiyat * OranBuyuk / 100
             OranBuyuk = (OranBuyuk / 100) + 1
-            txtSatisGenelToplam.EditValue = Oran * OranBuyuk
+            txtSatisGenelToplam.EditValue = Fiyat * OranBuyuk
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
     End Sub
 
-    Private Sub BarButtonItem6_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnKapat.ItemClick
+    Private Sub btnKapat_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnKapat.ItemClick
         Try
             ' Any error while closing is swallowed.
             Me.Close()
@@ -407,7 +407,7 @@ Partial Class FrmDemirbas
         End Try
     End Sub
 
-    Private Sub BarButtonItem8_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnYazdir.ItemClick
+    Private Sub btnYazdir_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnYazdir.ItemClick
         Try
             ' An unsaved card passes an empty record number.
             Dim s As New FrmListDizaynTip(ObredexCommon.Obredex.Enums.Design.Moduller.DemirCard,
@@ -435,7 +435,7 @@ Partial Class FrmDemirbas
             If dialog.ShowDialog = DialogResult.OK Then
                 For Each filePath As String In dialog.FileNames
                     ' Image.FromFile keeps each file locked while its image is held by the slider.
-                    ımageSlider1.Images.Add(Image.FromFile(filePath))
+                    ImageSlider1.Images.Add(Image.FromFile(filePath))
                 Next
             End If
         Catch ex As Exception
@@ -447,8 +447,8 @@ Partial Class FrmDemirbas
         Try
             ' With no images, the current index is invalid and the error goes to Msg.Hata. The
             ' removed image is disposed, which releases its file.
-            Dim Resim As Image = ımageSlider1.Images(ımageSlider1.CurrentImageIndex)
-            ımageSlider1.Images.RemoveAt(ımageSlider1.CurrentImageIndex)
+            Dim Resim As Image = ImageSlider1.Images(ImageSlider1.CurrentImageIndex)
+            ImageSlider1.Images.RemoveAt(ImageSlider1.CurrentImageIndex)
             Resim.Dispose()
         Catch ex As Exception
             Msg.Hata(ex)

@@ -22,21 +22,21 @@ Partial Public Class FrmDemirbas
     ''' caller, since errors go to Msg.Hata.
     ''' </summary>
     Private Sub Kaydet()
-        Dim cmdInsertStajyer As SqlCommand
+        Dim cmdInsertDemirbas As SqlCommand
         Dim LastId As Integer = 0
         ' Closing before opening gives a fresh open connection even when an earlier call threw
         ' before reaching its own Close and left Baglan open.
         If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Baglan.Open()
 
-        cmdInsertStajyer = New SqlCommand
+        cmdInsertDemirbas = New SqlCommand
 
-        cmdInsertStajyer.Connection = Baglan
+        cmdInsertDemirbas.Connection = Baglan
         Try
             ' The database name is joined into the text; only the column values are parameters.
             ' SELECT SCOPE_IDENTITY() returns the identity made by this INSERT in this scope, so
             ' identities made by triggers or other sessions are not picked up.
-            cmdInsertStajyer.CommandText = "INSERT INTO " & IslemlerDemirbas.ObredexName & "..TIK_TDEMKART(DEMDURUM,DEMNO,DEMCINS,DEMBIRIM,
+            cmdInsertDemirbas.CommandText = "INSERT INTO " & IslemlerDemirbas.ObredexName & "..TIK_TDEMKART(DEMDURUM,DEMNO,DEMCINS,DEMBIRIM,
                         DEMKATEGORI,DEMBARKOD, DEMMARKA,DEMMODEL,
                         DEMMENSEI,DEMGARANTISURE,DEMGIRISTAR,DEMAMORTUR,
                         DEMAMORYUZDE,DEMAMORSURE,DEMAMORBITIS,
@@ -66,52 +66,52 @@ Partial Public Class FrmDemirbas
             ' the column list. The status and depreciation type are stored as the combo's
             ' SelectedIndex, so reordering those combo items changes the meaning of rows already
             ' saved.
-            ParametreEkle(cmdInsertStajyer, "@DEMDURUM", txtcbDurum.SelectedIndex)
-            ParametreEkle(cmdInsertStajyer, "@DEMNO", txtDemirbasNo.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMCINS", txtDemirbasCinsi.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMBIRIM", txtCbBirim.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMKATEGORI", txtCbKategori.EditValue)
-            ParametreEkle(cmdInsertStajyer, "@DEMBARKOD", txtBarkod.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMMARKA", txtMarka.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMMODEL", txtModel.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMMENSEI", txtCbMensei.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMGARANTISURE", con.DateToSting(txtGarantiSuresi.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMGIRISTAR", con.DateToSting(txtdtGirisTarih.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMAMORTUR", txtCbAmortismanTuru.SelectedIndex)
-            ParametreEkle(cmdInsertStajyer, "@DEMAMORYUZDE", con.DecimalToSting(txtAmortisman.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMAMORSURE", txtAmortismanSuresi.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMAMORBITIS", txtAmortismanBitis.EditValue)
-            ParametreEkle(cmdInsertStajyer, "@DEMAMORDONEM", txtAmartismanDonemiGRP.EditValue)
-            ParametreEkle(cmdInsertStajyer, "@DEMACIK1", txtAciklama1.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMACIK2", txtAcikalama2.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMACIK3", txtAciklama3.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMOZKOD1", txtOzelKod1.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMOZKOD2", txtOzelKod2.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMOZKOD3", txtOzelKod3.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMOZKOD4", txtOzelKod4.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMOZKOD5", txtOzelKod5.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMOZELLIK", txtOzellikler.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMTAR", con.DateToSting(txtdtAlimTarih.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMEVRAKNO", txtAlisFaturaNo.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMCARKOD", txtAlisCariKodu.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMCARUNVAN", txtAlisCariAdi.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMFIYTUTAR", con.DecimalToSting(txtAlisfiyati.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMKDVYUZ", con.DecimalToSting(txtAlimKDV.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMKDVTUT", con.DecimalToSting(txtAlisKDVtutari.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMALIMGENTOP", con.DecimalToSting(txtAlisGenelToplam.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMSATTAR", con.DateToSting(txtSatisTarihi.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMSATEVRAKNO", txtSatisFaturaNo.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMSATCARKOD", txtSatisCariKod.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMSATCARUNVAN", txtSatisCariAdi.Text)
-            ParametreEkle(cmdInsertStajyer, "@DEMSATFIYTUTAR", con.DecimalToSting(txtSatisFiyat.EditValue))
-            ParametreEkle(cmdInsertStajyer, "@DEMSATKDVYUZ", con.DecimalToSting(txtSatisKDV.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMDURUM", txtcbDurum.SelectedIndex)
+            ParametreEkle(cmdInsertDemirbas, "@DEMNO", txtDemirbasNo.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMCINS", txtDemirbasCinsi.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMBIRIM", txtCbBirim.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMKATEGORI", txtCbKategori.EditValue)
+            ParametreEkle(cmdInsertDemirbas, "@DEMBARKOD", txtBarkod.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMMARKA", txtMarka.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMMODEL", txtModel.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMMENSEI", txtCbMensei.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMGARANTISURE", con.DateToSting(txtGarantiSuresi.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMGIRISTAR", con.DateToSting(txtdtGirisTarih.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMAMORTUR", txtCbAmortismanTuru.SelectedIndex)
+            ParametreEkle(cmdInsertDemirbas, "@DEMAMORYUZDE", con.DecimalToSting(txtAmortisman.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMAMORSURE", txtAmortismanSuresi.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMAMORBITIS", txtAmortismanBitis.EditValue)
+            ParametreEkle(cmdInsertDemirbas, "@DEMAMORDONEM", txtAmortismanDonemiGRP.EditValue)
+            ParametreEkle(cmdInsertDemirbas, "@DEMACIK1", txtAciklama1.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMACIK2", txtAciklama2.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMACIK3", txtAciklama3.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMOZKOD1", txtOzelKod1.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMOZKOD2", txtOzelKod2.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMOZKOD3", txtOzelKod3.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMOZKOD4", txtOzelKod4.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMOZKOD5", txtOzelKod5.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMOZELLIK", txtOzellikler.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMTAR", con.DateToSting(txtdtAlimTarih.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMEVRAKNO", txtAlisFaturaNo.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMCARKOD", txtAlisCariKodu.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMCARUNVAN", txtAlisCariAdi.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMFIYTUTAR", con.DecimalToSting(txtAlisfiyati.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMKDVYUZ", con.DecimalToSting(txtAlimKDV.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMKDVTUT", con.DecimalToSting(txtAlisKDVtutari.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMALIMGENTOP", con.DecimalToSting(txtAlisGenelToplam.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATTAR", con.DateToSting(txtSatisTarihi.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATEVRAKNO", txtSatisFaturaNo.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATCARKOD", txtSatisCariKod.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATCARUNVAN", txtSatisCariAdi.Text)
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATFIYTUTAR", con.DecimalToSting(txtSatisFiyat.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATKDVYUZ", con.DecimalToSting(txtSatisKDV.EditValue))
             ' An empty sales VAT amount is stored as 0 instead of going through DecimalToSting.
-            ParametreEkle(cmdInsertStajyer, "@DEMSATKDVTUT", If(txtSatisKDVTutari.EditValue = Nothing, 0, con.DecimalToSting(txtSatisKDVTutari.EditValue)))
-            ParametreEkle(cmdInsertStajyer, "@DEMSATGENTOP", con.DecimalToSting(txtSatisGenelToplam.EditValue))
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATKDVTUT", If(txtSatisKDVTutari.EditValue = Nothing, 0, con.DecimalToSting(txtSatisKDVTutari.EditValue)))
+            ParametreEkle(cmdInsertDemirbas, "@DEMSATGENTOP", con.DecimalToSting(txtSatisGenelToplam.EditValue))
 
             ' The INSERT returns no result set, so ExecuteScalar reads the value from the SELECT.
             ' SCOPE_IDENTITY is numeric and is converted to Integer here.
-            LastId = cmdInsertStajyer.ExecuteScalar()
+            LastId = cmdInsertDemirbas.ExecuteScalar()
             ' Guncelle uses txtKayitNo as DEMID, so a later save on this form updates the row just
             ' inserted.
             txtKayitNo.Text = LastId
@@ -133,19 +133,19 @@ Partial Public Class FrmDemirbas
     ''' values. The affected row count is not read, so the saved message is shown whatever it is.
     ''' </summary>
     Private Sub Guncelle()
-        Dim cmdUpdateStajyer As SqlCommand
+        Dim cmdUpdateDemirbas As SqlCommand
         Try
 
             ' Same close-then-open step as in Kaydet, for a connection left open by a failed call.
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
 
-            cmdUpdateStajyer = New SqlCommand
+            cmdUpdateDemirbas = New SqlCommand
 
 
-            cmdUpdateStajyer.Connection = Baglan
+            cmdUpdateDemirbas.Connection = Baglan
 
-            cmdUpdateStajyer.CommandText = "
+            cmdUpdateDemirbas.CommandText = "
                                         UPDATE " & IslemlerDemirbas.ObredexName & "..TIK_TDEMKART
                                            SET [DEMDURUM] =     @DEMDURUM
                                               ,[DEMNO] =        @DEMNO
@@ -190,53 +190,53 @@ Partial Public Class FrmDemirbas
                                               ,[DEMSATGENTOP] =   @DEMSATGENTOP
                                          WHERE DEMID=@DEMID"
 
-            ParametreEkle(cmdUpdateStajyer, "@DEMDURUM", txtcbDurum.SelectedIndex)
-            ParametreEkle(cmdUpdateStajyer, "@DEMNO", txtDemirbasNo.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMCINS", txtDemirbasCinsi.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMBIRIM", txtCbBirim.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMKATEGORI", txtCbKategori.EditValue)
-            ParametreEkle(cmdUpdateStajyer, "@DEMBARKOD", txtBarkod.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMMARKA", txtMarka.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMMODEL", txtModel.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMMENSEI", txtCbMensei.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMGARANTISURE", con.DateToSting(txtGarantiSuresi.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMGIRISTAR", con.DateToSting(txtdtGirisTarih.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMAMORTUR", txtCbAmortismanTuru.SelectedIndex)
-            ParametreEkle(cmdUpdateStajyer, "@DEMAMORYUZDE", con.DecimalToSting(txtAmortisman.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMDURUM", txtcbDurum.SelectedIndex)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMNO", txtDemirbasNo.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMCINS", txtDemirbasCinsi.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMBIRIM", txtCbBirim.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMKATEGORI", txtCbKategori.EditValue)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMBARKOD", txtBarkod.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMMARKA", txtMarka.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMMODEL", txtModel.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMMENSEI", txtCbMensei.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMGARANTISURE", con.DateToSting(txtGarantiSuresi.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMGIRISTAR", con.DateToSting(txtdtGirisTarih.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMAMORTUR", txtCbAmortismanTuru.SelectedIndex)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMAMORYUZDE", con.DecimalToSting(txtAmortisman.EditValue))
             ' The period takes EditValue here, while Kaydet takes Text for the same column.
-            ParametreEkle(cmdUpdateStajyer, "@DEMAMORSURE", txtAmortismanSuresi.EditValue)
-            ParametreEkle(cmdUpdateStajyer, "@DEMAMORBITIS", txtAmortismanBitis.EditValue)
-            ParametreEkle(cmdUpdateStajyer, "@DEMAMORDONEM", txtAmartismanDonemiGRP.EditValue)
-            ParametreEkle(cmdUpdateStajyer, "@DEMACIK1", txtAciklama1.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMACIK2", txtAcikalama2.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMACIK3", txtAciklama3.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMOZKOD1", txtOzelKod1.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMOZKOD2", txtOzelKod2.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMOZKOD3", txtOzelKod3.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMOZKOD4", txtOzelKod4.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMOZKOD5", txtOzelKod5.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMOZELLIK", txtOzellikler.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMTAR", con.DateToSting(txtdtAlimTarih.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMEVRAKNO", txtAlisFaturaNo.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMCARKOD", txtAlisCariKodu.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMCARUNVAN", txtAlisCariAdi.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMFIYTUTAR", con.DecimalToSting(txtAlisfiyati.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMKDVYUZ", con.DecimalToSting(txtAlimKDV.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMKDVTUT", con.DecimalToSting(txtAlisKDVtutari.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMALIMGENTOP", con.DecimalToSting(txtAlisGenelToplam.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATTAR", con.DateToSting(txtSatisTarihi.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATEVRAKNO", txtSatisFaturaNo.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATCARKOD", txtSatisCariKod.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATCARUNVAN", txtSatisCariAdi.Text)
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATFIYTUTAR", con.DecimalToSting(txtSatisFiyat.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATKDVYUZ", con.DecimalToSting(txtSatisKDV.EditValue))
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATKDVTUT", If(txtSatisKDVTutari.EditValue = Nothing, 0, con.DecimalToSting(txtSatisKDVTutari.EditValue)))
-            ParametreEkle(cmdUpdateStajyer, "@DEMSATGENTOP", con.DecimalToSting(txtSatisGenelToplam.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMAMORSURE", txtAmortismanSuresi.EditValue)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMAMORBITIS", txtAmortismanBitis.EditValue)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMAMORDONEM", txtAmortismanDonemiGRP.EditValue)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMACIK1", txtAciklama1.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMACIK2", txtAciklama2.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMACIK3", txtAciklama3.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMOZKOD1", txtOzelKod1.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMOZKOD2", txtOzelKod2.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMOZKOD3", txtOzelKod3.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMOZKOD4", txtOzelKod4.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMOZKOD5", txtOzelKod5.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMOZELLIK", txtOzellikler.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMTAR", con.DateToSting(txtdtAlimTarih.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMEVRAKNO", txtAlisFaturaNo.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMCARKOD", txtAlisCariKodu.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMCARUNVAN", txtAlisCariAdi.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMFIYTUTAR", con.DecimalToSting(txtAlisfiyati.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMKDVYUZ", con.DecimalToSting(txtAlimKDV.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMKDVTUT", con.DecimalToSting(txtAlisKDVtutari.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMALIMGENTOP", con.DecimalToSting(txtAlisGenelToplam.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATTAR", con.DateToSting(txtSatisTarihi.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATEVRAKNO", txtSatisFaturaNo.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATCARKOD", txtSatisCariKod.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATCARUNVAN", txtSatisCariAdi.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATFIYTUTAR", con.DecimalToSting(txtSatisFiyat.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATKDVYUZ", con.DecimalToSting(txtSatisKDV.EditValue))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATKDVTUT", If(txtSatisKDVTutari.EditValue = Nothing, 0, con.DecimalToSting(txtSatisKDVTutari.EditValue)))
+            ParametreEkle(cmdUpdateDemirbas, "@DEMSATGENTOP", con.DecimalToSting(txtSatisGenelToplam.EditValue))
             ' The key is sent as text like every other parameter, and SQL Server converts it to
             ' the DEMID column type.
-            ParametreEkle(cmdUpdateStajyer, "@DEMID", txtKayitNo.Text)
+            ParametreEkle(cmdUpdateDemirbas, "@DEMID", txtKayitNo.Text)
 
-            cmdUpdateStajyer.ExecuteNonQuery()
+            cmdUpdateDemirbas.ExecuteNonQuery()
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Mesaj(Msg.Saved, False)
         Catch ex As Exception

@@ -52,7 +52,7 @@ Partial Class FrmDemirbas
     Friend WithEvents LabelControl39 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LabelControl44 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents txtKayitNo As DevExpress.XtraEditors.TextEdit
-    Friend WithEvents txtAmartismanDonemiGRP As DevExpress.XtraEditors.RadioGroup
+    Friend WithEvents txtAmortismanDonemiGRP As DevExpress.XtraEditors.RadioGroup
     Friend WithEvents txtCbAmortismanTuru As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents LabelControl46 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LabelControl45 As DevExpress.XtraEditors.LabelControl

@@ -96,7 +96,7 @@ Public Class FrmListDemirbas
         End Try
     End Sub
 
-    Private Sub GridControl1_EditorKeyDown(sender As Object, e As KeyEventArgs) Handles GridControl1.KeyDown
+    Private Sub GridControl1_KeyDown(sender As Object, e As KeyEventArgs) Handles GridControl1.KeyDown
         Try
             ' Enter does the same as a double-click: it picks the row in picker mode and opens the
             ' asset card otherwise.
@@ -126,7 +126,7 @@ Public Class FrmListDemirbas
         End Try
     End Sub
 
-    Private Sub BarButtonItem2_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnDuzenle.ItemClick
+    Private Sub btnDuzenle_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnDuzenle.ItemClick
         Try
             GridControl1_DoubleClick(sender, e)
         Catch ex As Exception
@@ -153,7 +153,7 @@ Public Class FrmListDemirbas
         End Try
     End Sub
 
-    Private Sub BarButtonItem4_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnYazdir.ItemClick
+    Private Sub btnYazdir_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnYazdir.ItemClick
         Try
             Dim frm As New ObredexForms.FrmListDizaynTip(Obredex.Enums.Design.Moduller.Demirbas, GridView1.GetFocusedRowCellValue("DEMID").ToString().Trim, "", "")
             frm.ShowDialog()

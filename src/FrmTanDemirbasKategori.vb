@@ -61,7 +61,7 @@ Public Class FrmTanDemirbasKategori
 
     End Sub
 
-    Private Sub BarButtonItem2_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnSil.ItemClick
+    Private Sub btnSil_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnSil.ItemClick
         Try
             If Msg.Sor(Msg.AskDelete, False) = Windows.Forms.DialogResult.OK Then
                 Sil()
