@@ -81,7 +81,7 @@ Public Class KartTests
                 kart.txtKayitNo.Text = "5"
                 kart.txtMarka.Text = "Acme"
                 kart.txtAlisfiyati.EditValue = 250D
-                kart.txtAmartismanDonemiGRP.SelectedIndex = 0
+                kart.txtAmortismanDonemiGRP.SelectedIndex = 0
                 kart.txtdtAlimTarih.EditValue = #2024-01-15#
                 Zimmet(kart, #2024-02-01#, "Ali Yılmaz", "Ayşe Demir", "ilk")
                 Sec(kart.GridControl1, 0)
@@ -91,7 +91,7 @@ Public Class KartTests
                 Assert.Equal("", kart.txtDemirbasCinsi.Text)
                 Assert.Equal("", kart.txtMarka.Text)
                 Assert.Equal(0, kart.txtcbDurum.SelectedIndex)
-                Assert.Equal(2, kart.txtAmartismanDonemiGRP.SelectedIndex)
+                Assert.Equal(2, kart.txtAmortismanDonemiGRP.SelectedIndex)
                 Assert.Equal(0D, CDec(kart.txtAlisfiyati.EditValue))
                 Assert.Null(kart.txtdtAlimTarih.EditValue)
                 Assert.Equal(Date.Today, CDate(kart.txtdtGirisTarih.EditValue).Date)
@@ -122,7 +122,7 @@ Public Class KartTests
                 kart.txtCbBirim.Text = "KUTU"
                 kart.txtMarka.Text = "Acme"
                 kart.txtCbMensei.Text = "Almanya"
-                kart.txtAmartismanDonemiGRP.SelectedIndex = 0
+                kart.txtAmortismanDonemiGRP.SelectedIndex = 0
                 ' A year typed and left shows through the n0 mask as "2,030".
                 kart.txtAmortismanBitis.Text = "2030"
                 Tetikle(kart.txtAmortismanBitis.Controls(0), "OnLeave", EventArgs.Empty)
@@ -261,7 +261,7 @@ Public Class KartTests
         Assert.Equal("iki düzelt", Sorgu("SELECT DEMZIMACIKLAMA FROM TIK_TDEMZIMMET WHERE DEMZIMDEMID=@p0", id))
     End Sub
 
-    ' Issue 7: sales date, "Aylık" and assignments added before and after the first save load back once each.
+    ' The sales date, "Aylık" and assignments added before and after the first save load back once each.
     <Fact>
     Public Sub Geri_yuklenen_kart_satis_tarihi_aylik_ve_iki_zimmetle_gelir()
         Dim no = YeniNo()
@@ -271,7 +271,7 @@ Public Class KartTests
                 Doldur(kart, no)
                 kart.txtdtAlimTarih.EditValue = #2024-01-15#
                 kart.txtSatisTarihi.EditValue = #2024-07-01#
-                kart.txtAmartismanDonemiGRP.SelectedIndex = 0
+                kart.txtAmortismanDonemiGRP.SelectedIndex = 0
                 Zimmet(kart, #2024-02-01#, "Ali Yılmaz", "Ayşe Demir", "önce")
                 kart.btnKaydet.PerformClick()
                 Zimmet(kart, #2024-04-01#, "Ayşe Demir", "Mehmet Kaya", "sonra")
@@ -281,7 +281,7 @@ Public Class KartTests
                 yuklu.Eski(CInt(Alan(no, "DEMID")))
                 Assert.Equal(#2024-07-01#, CDate(yuklu.txtSatisTarihi.EditValue).Date)
                 Assert.Equal(#2024-01-15#, CDate(yuklu.txtdtAlimTarih.EditValue).Date)
-                Assert.Equal("Aylık", yuklu.txtAmartismanDonemiGRP.Properties.Items(yuklu.txtAmartismanDonemiGRP.SelectedIndex).Description)
+                Assert.Equal("Aylık", yuklu.txtAmortismanDonemiGRP.Properties.Items(yuklu.txtAmortismanDonemiGRP.SelectedIndex).Description)
                 Assert.Equal({"önce", "sonra"}, Notlar(yuklu).OrderBy(Function(s) s))
                 yuklu.btnKaydet.PerformClick()
                 yuklu.Close()
@@ -499,12 +499,12 @@ Public Class KartTests
                 Adimlar.Enqueue(Sub(f As Form) DosyaSec(f, """" & dosyalar(0) & """ """ & dosyalar(1) & """"))
                 Tetikle(kart.btnFotoEkle, "OnClick", EventArgs.Empty)
                 Assert.Empty(Mesajlar)
-                Assert.Equal(2, kart.ımageSlider1.Images.Count)
-                kart.ımageSlider1.CurrentImageIndex = 1
+                Assert.Equal(2, kart.ImageSlider1.Images.Count)
+                kart.ImageSlider1.CurrentImageIndex = 1
                 Tetikle(kart.btnFotoSil, "OnClick", EventArgs.Empty)
-                Assert.Equal(1, kart.ımageSlider1.Images.Count)
+                Assert.Equal(1, kart.ImageSlider1.Images.Count)
                 Tetikle(kart.btnFotoSil, "OnClick", EventArgs.Empty)
-                Assert.Empty(kart.ımageSlider1.Images)
+                Assert.Empty(kart.ImageSlider1.Images)
                 kart.Close()
             End Sub)
     End Sub
