@@ -199,13 +199,12 @@ Partial Public Class FrmDemirbas
                 txtSatisGenelToplam.EditValue = CDec(Deger("DEMSATGENTOP"))
                 ' A non-empty txtKayitNo is what makes the save handler take the update path.
                 txtKayitNo.Text = Id.ToString
-                Call demirbaslist(CInt(txtKayitNo.Text))
+                Call demirbaslist(txtKayitNo.Text)
                 ' The reader must be closed before Komut is reused below. A connection allows only
                 ' one open reader unless MARS is enabled.
                 Okuyucu.Close()
                 Komut.CommandText = "select * from " & IslemlerDemirbas.ObredexName & "..TIK_TDEMZIMMET WHERE DEMZIMDEMID = '" & Id & "'"
                 Dim DaIliski = New SqlDataAdapter(Komut)
-                DaIliski.SelectCommand = Komut
                 ' Fill adds to the rows already in the table. It is cleared first so assignments
                 ' from the previous record do not stay.
                 DtZimmet.Rows.Clear()
@@ -224,7 +223,6 @@ Partial Public Class FrmDemirbas
     ''' </summary>
     Private Sub btnKaydet_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnKaydet.ItemClick
         Try
-            Dim kontrol As Integer = 0
             ' Nothing is written unless the user confirms the save prompt.
             If Msg.Sor(Msg.AskSave, False) = DialogResult.OK Then
                 If txtKayitNo.Text.Length = 0 Then

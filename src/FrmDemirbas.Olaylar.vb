@@ -240,8 +240,6 @@ Partial Class FrmDemirbas
             ' database here.
             If Msg.Sor("Seçili Satırı Silmek İstediğinizden Emin Misiniz..", False) = DialogResult.OK Then
                 GridView1.DeleteSelectedRows()
-            Else
-
             End If
         Catch ex As Exception
             Msg.Hata(ex)

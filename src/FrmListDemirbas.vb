@@ -15,7 +15,6 @@ Public Class FrmListDemirbas
     Public FormDialog As Boolean = False
     Public Baglan As New SqlConnection(Islemler.Command.Connection.ConnectionString)
     Public Msg As New Obredex.Editors.Messages(Islemler.ApplicationName)
-    Private f As FrmDemirbas
     Public Sub New(Optional ByVal _FormDialog As Boolean = False)
 
         ' Bu çağrı Windows Form Tasarımcısı için gereklidir.

@@ -24,8 +24,6 @@ Public Class FrmTanDemirbasKategori
     ''' values.
     ''' </summary>
     Public Result As New FrmTanDemirbasKategori.IResult
-    Dim con As New Obredex.Convert
-    Dim say As Integer = 0
     Public Baglan As New SqlConnection(Command.Connection.ConnectionString)
     Public Msg As New Obredex.Editors.Messages(ApplicationName)
     Public Enum FormType
